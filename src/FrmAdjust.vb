@@ -910,7 +910,7 @@ Public Class FrmAdjust
 
 #Region "結果を保存する"
     ''' <summary>
-    ''' Returns 0 when saved, 1 when the write throws, and 9 on Cancel.
+    ''' Returns 0 when saved, 1 when the write throws, and 2 on Cancel.
     ''' </summary>
     Private Function FileResult_DataSave(ByVal InitFileName As String) As Integer
         Dim ret As Integer
@@ -965,7 +965,7 @@ Public Class FrmAdjust
                         ret = 1
                     End Try
                 Case Windows.Forms.DialogResult.Cancel
-                    ret = 9
+                    ret = 2
             End Select
         End With
 

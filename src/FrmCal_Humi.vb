@@ -1204,7 +1204,7 @@ FuncEnd:
     End Sub
 
     ''' <summary>
-    ''' Returns 0 after the file is written and 1 when writing throws.
+    ''' Returns 0 after the file is written, 1 when writing throws and 2 on Cancel.
     ''' </summary>
     Private Function FileResult_DataSave(InitFileName As String) As Integer
         Dim retStatus As Integer
@@ -1257,7 +1257,7 @@ FuncEnd:
                     End Try
 
                 Case DialogResult.Cancel
-                    retStatus = 9
+                    retStatus = 2
                 Case Else
                     ' 処理なし
 

@@ -1452,7 +1452,7 @@ Public Class FrmCal_Temp
                         FileResult_DataSave = 1
                     End Try
                 Case Windows.Forms.DialogResult.Cancel
-                    FileResult_DataSave = 9
+                    FileResult_DataSave = 2
             End Select
 
 

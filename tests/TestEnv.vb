@@ -1,0 +1,66 @@
+Imports System.Reflection
+
+''' <summary>
+''' Test helpers: a home and working folder of the tests' own, and the answering of the program's
+''' message boxes and modal windows while a step runs.
+''' </summary>
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+Friend Module TestEnv
+
+    ''' <summary>
+    ''' Under Mono the registry lives in $HOME/.mono/registry, and the data folder lands in the
+    ''' working folder, which is set to HOME here. tests/run gives HOME a fresh temporary folder;
+    ''' any other HOME is refused, so the tests never touch the registry of whoever runs them.
+    ''' </summary>
+    Public Sub Init()
+        Dim home = Environment.GetEnvironmentVariable("HOME")
+        If home Is Nothing OrElse Not home.StartsWith(IO.Path.GetTempPath()) Then
+            Throw New InvalidOperationException("run the tests through tests/run")
+        End If
+        IO.Directory.SetCurrentDirectory(home)
+    End Sub
+
+    ''' <summary>Removes every saved setting of the program.</summary>
+    Public Sub ClearRegistry()
+        Init()
+        If GetSetting("VALRAVIA", "SYSTEM", "Version", "") <> "" Then DeleteSetting("VALRAVIA")
+    End Sub
+
+    ''' <summary>
+    ''' Runs an action and answers each message box it shows with the button named answer (the first
+    ''' button where there is none of that name). Each other modal window that opens is handed to
+    ''' onDialog, which must close it. Returns "caption|text" of every message box shown.
+    ''' </summary>
+    Public Function Answering(action As Action, Optional answer As String = "OK", Optional onDialog As Action(Of Form) = Nothing) As List(Of String)
+        Dim shown As New List(Of String)
+        Dim handled As New HashSet(Of Form)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick,
+            Sub()
+                For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                    If handled.Contains(f) OrElse Not f.Visible Then Continue For
+                    If f.GetType().Name = "MessageBoxForm" Then
+                        handled.Add(f)
+                        Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                        shown.Add(f.Text & "|" & CStr(text))
+                        Dim buttons = f.Controls.OfType(Of Button)().ToList()
+                        Dim pick = buttons.FirstOrDefault(Function(b) b.Text = answer)
+                        If pick Is Nothing Then pick = buttons.First()
+                        pick.PerformClick()
+                    ElseIf f.Modal AndAlso onDialog IsNot Nothing Then
+                        handled.Add(f)
+                        onDialog(f)
+                    End If
+                Next
+            End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+            timer.Dispose()
+        End Try
+        Return shown
+    End Function
+
+End Module
