@@ -24,8 +24,9 @@ Public Class FrmLogData
             txtEndDateTime.Text = .LogFileData.EndDateTime.ToString("yyyy年MM月dd日 HH時mm分ss秒")
             txtMeasureLocation.Text = .MeasureLocation
             txtPerson.Text = .Person
-            ' Each element of Comment is shown as its own line.
-            txtComment.Lines = .Comment
+            ' Each element of Comment is shown as its own line. A log read from the device has no
+            ' Comment yet, which Mono's Lines setter does not take as empty.
+            txtComment.Lines = If(.Comment, New String() {})
         End With
 
         '------------------------------------
