@@ -27,6 +27,30 @@ Friend Module TestEnv
     End Sub
 
     ''' <summary>
+    ''' Connects the USB logger stand-in to a fresh copy of stubs/device.txt, changed by the given
+    ''' key=value lines, and returns the path of that memory file.
+    ''' </summary>
+    Public Function ConnectDevice(ParamArray changes As String()) As String
+        Init()
+        Dim lines = IO.File.ReadAllLines(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device.txt")).ToList()
+        For Each change In changes
+            Dim key = change.Split("="c)(0) & "="
+            lines(lines.FindIndex(Function(l) l.StartsWith(key))) = change
+        Next
+        Dim path = IO.Path.GetFullPath("device.txt")
+        IO.File.WriteAllLines(path, lines)
+        Environment.SetEnvironmentVariable("VALRAVIA_DEVICE", path)
+        Return path
+    End Function
+
+    ''' <summary>The value of a key in the device memory file.</summary>
+    Public Function DeviceValue(key As String) As String
+        Dim line = IO.File.ReadAllLines(Environment.GetEnvironmentVariable("VALRAVIA_DEVICE")).FirstOrDefault(Function(l) l.StartsWith(key & "="))
+        If line Is Nothing Then Return Nothing
+        Return line.Substring(key.Length + 1).Split("#"c)(0).Trim()
+    End Function
+
+    ''' <summary>
     ''' Runs an action and answers each message box it shows with the button named answer (the first
     ''' button where there is none of that name). Each other modal window that opens is handed to
     ''' onDialog, which must close it. Returns "caption|text" of every message box shown.
@@ -48,8 +72,10 @@ Friend Module TestEnv
                         If pick Is Nothing Then pick = buttons.First()
                         pick.PerformClick()
                     ElseIf f.Modal AndAlso onDialog IsNot Nothing Then
+                        ' Mono fires no tick while one runs, so a handler that opens a message box
+                        ' runs from the message loop instead.
                         handled.Add(f)
-                        onDialog(f)
+                        f.BeginInvoke(onDialog, f)
                     End If
                 Next
             End Sub

@@ -1,0 +1,146 @@
+Imports VALRAVIA.My
+
+''' <summary>
+''' The device jobs of the main window (2, 4 to 9) through FrmMain with the USB logger stand-in,
+''' and the rules they rest on.
+''' </summary>
+Public Class DeviceTests
+    Implements IDisposable
+
+    Private ReadOnly main As FrmMain
+
+    Public Sub New()
+        TestEnv.ClearRegistry()
+        TestEnv.ConnectDevice()
+        TestEnv.Answering(Sub() MyProject.Forms.FrmMain.Show())
+        main = MyProject.Forms.FrmMain
+        RetryCount = 0
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        TestEnv.Answering(Sub() main.Close(), "Yes")
+    End Sub
+
+    Private Function Click(button As Button, Optional answer As String = "OK", Optional onDialog As Action(Of Form) = Nothing) As List(Of String)
+        Return TestEnv.Answering(Sub() button.PerformClick(), answer, onDialog)
+    End Function
+
+    Private Function UsbList() As String
+        Dim text As String = Nothing
+        Click(main.BtnUSB, onDialog:=Sub(f)
+                                         text = DirectCast(f, FrmUsbConnect).txtUsb.Text
+                                         f.Close()
+                                     End Sub)
+        Return text
+    End Function
+
+    <Fact>
+    Public Sub UsbListShowsTheDeviceOrDeviceNotFound()
+        Assert.Equal("1：COMM-01" & vbCrLf, UsbList())
+        Environment.SetEnvironmentVariable("VALRAVIA_DEVICE", Nothing)
+        Assert.Contains("DEVICE NOT FOUND", UsbList())
+        ' without the device, every device button says it is not connected
+        Assert.Single(Click(main.BtnGetInfo))
+    End Sub
+
+    <Fact>
+    Public Sub GetInfoListsTheLogFilesAndDetailShowsTheSettings()
+        Assert.Empty(Click(main.BtnGetInfo))
+        Assert.Equal("V1.00", main.LblVersion.Text)
+        Assert.Equal("60", main.LblLogInterval.Text)
+        Assert.Equal("手動ロギング", main.LblLogMode.Text)
+        Assert.Equal("2", main.LblLogFileCount.Text)
+        Assert.Equal(2, main.DgvLogFile.Rows.Count)
+        Dim row = main.DgvLogFile.Rows(1).Cells
+        Assert.Equal({"2", "2026/12/14 12:00:00", "2026/12/14 12:20:00", "3"},
+                     {row(0).Value.ToString(), row(1).Value.ToString(), row(2).Value.ToString(), row(3).Value.ToString()})
+
+        Dim detail As String() = Nothing
+        Click(main.BtnDetail, onDialog:=Sub(f)
+                                            Dim d = DirectCast(f, FrmDetail)
+                                            detail = {d.LblDeviceVersion.Text, d.LblLogFileCount.Text, d.LblLogInterval.Text, d.LblLogMode.Text}
+                                            f.Close()
+                                        End Sub)
+        Assert.Equal({"V1.00", "2", "60", "手動ロギング"}, detail)
+    End Sub
+
+    <Fact>
+    Public Sub GetInfoRefusesAnotherModel()
+        TestEnv.ConnectDevice("model=OTHER-1")
+        Dim shown = Click(main.BtnGetInfo)
+        Assert.Single(shown)
+        Assert.Equal("", main.LblVersion.Text)
+        Assert.Equal(0, main.DgvLogFile.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub SetClockSetsTheDeviceClockToThePcTime()
+        TestEnv.ConnectDevice("clock=7200")
+        Click(main.BtnGetInfo)
+        Dim shown = Click(main.BtnSetClock)
+        Assert.Single(shown)
+        Assert.InRange(CInt(TestEnv.DeviceValue("clock")), -2, 0)
+        Assert.InRange(Date.Parse(main.LblClock.Text), Now.AddSeconds(-5), Now.AddSeconds(1))
+    End Sub
+
+    <Fact>
+    Public Sub ModeSetsGoToTheRegistryAndTheDevice()
+        main.OptLedOFF.Checked = True
+        main.OptAscON.Checked = True
+        main.OptFanON.Checked = True
+        Assert.Single(Click(main.BtnLedSet))
+        Assert.Single(Click(main.BtnAscSet))
+        Assert.Single(Click(main.BtnFanSet))
+        Assert.Equal({"0", "1", "1"}, {TestEnv.DeviceValue("led"), TestEnv.DeviceValue("asc"), TestEnv.DeviceValue("fan")})
+        Assert.Equal({"0", "1", "1"}, {GetSetting("VALRAVIA", "SYSTEM", "LedMode"), GetSetting("VALRAVIA", "SYSTEM", "AscMode"), GetSetting("VALRAVIA", "SYSTEM", "FanMode")})
+    End Sub
+
+    <Fact>
+    Public Sub ALoggingDeviceRefusesTheSetsAndTheErase()
+        TestEnv.ConnectDevice("logging=1")
+        Dim before = IO.File.ReadAllText(Environment.GetEnvironmentVariable("VALRAVIA_DEVICE"))
+        main.OptLedOFF.Checked = True
+        Dim shown = Click(main.BtnLedSet)
+        shown.AddRange(Click(main.BtnSetClock))
+        shown.AddRange(Click(main.BtnLogErase, "Yes"))
+        Assert.Contains(shown, Function(s) s.Contains("ロギング中"))
+        Assert.Equal(before, IO.File.ReadAllText(Environment.GetEnvironmentVariable("VALRAVIA_DEVICE")))
+        Assert.Equal(4, shown.Count)
+    End Sub
+
+    <Fact>
+    Public Sub EraseLeavesNoLogFiles()
+        Click(main.BtnGetInfo)
+        Click(main.BtnLogErase, "Yes")
+        Assert.Equal("0", main.LblLogFileCount.Text)
+        Assert.Equal(0, main.DgvLogFile.Rows.Count)
+        Assert.Null(TestEnv.DeviceValue("file"))
+    End Sub
+
+    <Fact>
+    Public Sub DownloadShowsEveryRecordOfTheChosenFile()
+        Click(main.BtnGetInfo)
+        ' the user's click on the second row
+        main.DgvLogFile.CurrentCell = main.DgvLogFile.Rows(1).Cells(0)
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.DgvLogFile, {New DataGridViewCellEventArgs(0, 1)})
+        Assert.True(main.BtnGetLogData.Enabled)
+        Dim rows As New List(Of String)
+        Click(main.BtnGetLogData, "Yes", Sub(f)
+                                              For Each r As DataGridViewRow In DirectCast(f, FrmLogData).DgvMeasureData.Rows
+                                                  rows.Add(String.Join(" ", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.FormattedValue)))
+                                              Next
+                                              f.Close()
+                                          End Sub)
+        Assert.Equal({"1 2026/12/14 12:00:00 1.2 602 25.1 38.0 0", "2 2026/12/14 12:10:00 1.5 615 25.2 38.1 1", "3 2026/12/14 12:20:00 1.4 610 25.0 38.3 0"}, rows)
+    End Sub
+
+    <Fact>
+    Public Sub AReplyThatNeverComesTimesOut()
+        Assert.Equal(0, CInt(Comm_DeviceCheck()))
+        Dim reply = "unchanged"
+        Assert.Equal(EnumCOMM_RESPONSE.COMM_RES_TIMEOUT, CType(GetReceiveData(reply, 200), EnumCOMM_RESPONSE))
+        Assert.Equal("", reply)
+        Usb_DeviceClose()
+    End Sub
+
+End Class
