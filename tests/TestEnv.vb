@@ -23,7 +23,7 @@ Friend Module TestEnv
     ''' <summary>Removes every saved setting of the program.</summary>
     Public Sub ClearRegistry()
         Init()
-        If GetSetting("VALRAVIA", "SYSTEM", "Version", "") <> "" Then DeleteSetting("VALRAVIA")
+        If GetAllSettings("VALRAVIA", "SYSTEM") IsNot Nothing Then DeleteSetting("VALRAVIA")
     End Sub
 
     ''' <summary>
@@ -58,6 +58,7 @@ Friend Module TestEnv
     Public Function Answering(action As Action, Optional answer As String = "OK", Optional onDialog As Action(Of Form) = Nothing) As List(Of String)
         Dim shown As New List(Of String)
         Dim handled As New HashSet(Of Form)
+        Dim failure As Exception = Nothing
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick,
             Sub()
@@ -75,7 +76,14 @@ Friend Module TestEnv
                         ' Mono fires no tick while one runs, so a handler that opens a message box
                         ' runs from the message loop instead.
                         handled.Add(f)
-                        f.BeginInvoke(onDialog, f)
+                        f.BeginInvoke(Sub()
+                                          Try
+                                              onDialog(f)
+                                          Catch ex As Exception
+                                              failure = ex
+                                              f.Dispose()
+                                          End Try
+                                      End Sub)
                     End If
                 Next
             End Sub
@@ -86,6 +94,7 @@ Friend Module TestEnv
             timer.Stop()
             timer.Dispose()
         End Try
+        If failure IsNot Nothing Then Throw New Exception("in a window", failure)
         Return shown
     End Function
 

@@ -1,0 +1,152 @@
+Imports VALRAVIA.My
+
+''' <summary>
+''' The settings windows that talk to the device: logging settings (16), CO/CO2 adjustment (17) and
+''' the maker menu's temperature and humidity calibration (18 to 20).
+''' </summary>
+Public Class SetupTests
+    Implements IDisposable
+
+    Private ReadOnly main As FrmMain
+
+    Public Sub New()
+        TestEnv.ClearRegistry()
+        TestEnv.ConnectDevice()
+        SaveSetting("VALRAVIA", "SYSTEM", "Pwd", "sst")
+        SaveSetting("VALRAVIA", "SYSTEM", "TempSampleTime", "5")
+        SaveSetting("VALRAVIA", "SYSTEM", "HumiSampleTime", "5")
+        TestEnv.Answering(Sub() MyProject.Forms.FrmMain.Show())
+        main = MyProject.Forms.FrmMain
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        TestEnv.Answering(Sub() main.Close(), "Yes")
+    End Sub
+
+    Private Shared Function Find(f As Form, name As String) As Control
+        Return f.Controls.Find(name, True).Single()
+    End Function
+
+    Private Shared Sub Press(f As Form, name As String)
+        DirectCast(Find(f, name), Button).PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub LoggingSettingsGoToTheRegistryAndTheDevice()
+        Dim start = Now.Date.AddDays(1).AddHours(9)
+        Dim lastSave As String = Nothing
+        Dim shown = TestEnv.Answering(
+            Sub() main.BtnLogSetting.PerformClick(),
+            onDialog:=Sub(f)
+                          Dim s = DirectCast(f, FrmLogSetting)
+                          s.UdLogInterval.Value = 10
+                          s.OptTimerLogging.Checked = True
+                          s.ChkDateEnable.Checked = True
+                          s.DateTimePicker_StartTime.Value = start
+                          s.OptLogTime.Checked = True
+                          s.UdLogTime.Value = 30
+                          lastSave = s.LblLastSaveDateTime.Text
+                          s.BtnSet.PerformClick()
+                          s.BtnBack.PerformClick()
+                      End Sub)
+        Assert.Equal(start.AddMinutes(30).ToString("yyyy/MM/dd HH:mm:ss"), lastSave)
+        Assert.Single(shown)
+        Assert.Equal({"10", "1", "1", start.ToString("yyMMddHHmmss"), "1", "30"},
+                     {"interval", "timer", "dateenable", "start", "endselect", "time"}.Select(AddressOf TestEnv.DeviceValue))
+        Assert.Equal("True", GetSetting("VALRAVIA", "SYSTEM", "LoggingTimerFlag"))
+    End Sub
+
+    ' The adjustment and calibration windows dispose themselves on OK, which Mono does not take
+    ' well inside ShowDialog under a test; they are shown here as their buttons show them, but
+    ' modeless.
+
+    <Fact>
+    Public Sub AdjustmentSamplesTheDeviceAndSendsTheCorrection()
+        Dim a As New FrmAdjust
+        Dim readings As String() = Nothing
+        Dim result As String = Nothing
+        TestEnv.Answering(
+            Sub()
+                a.Show()
+                ' the user stops the sampling after a few readings
+                Dim stopper As New Timer With {.Interval = 2500}
+                AddHandler stopper.Tick, Sub()
+                                             stopper.Stop()
+                                             a.BtnStartStop.PerformClick()
+                                         End Sub
+                stopper.Start()
+                a.BtnStartStop.PerformClick()
+                readings = {a.LblMeasureCo.Text, a.LblMeasureCo2.Text}
+                a.UdCoStdGas.Value = 10D
+                a.UdCo2StdGas.Value = 450D
+                a.BtnAdjust.PerformClick()
+                result = a.TxtCoefs.Text
+                a.BtnOK.PerformClick()
+            End Sub, "Yes")
+        Assert.Equal({"8.5", "415"}, readings)
+        Assert.Contains("CO補正値：1.500", result)
+        Assert.Contains("設定OK", result)
+        Assert.Equal("1.500", TestEnv.DeviceValue("co_correction"))
+        Assert.Equal("450", TestEnv.DeviceValue("co2_reference"))
+        Assert.Equal("450", GetSetting("VALRAVIA", "SYSTEM", "Co2StdGas"))
+    End Sub
+
+    <Fact>
+    Public Sub MakerMenuOpensBothCalibrationWindows()
+        Dim opened As New List(Of String)
+        TestEnv.Answering(
+            Sub() main.BtnMakerSetup.PerformClick(),
+            onDialog:=Sub(f)
+                          If TypeOf f Is FrmMakerSetup Then
+                              opened.Add(f.Text)
+                              Press(f, "BtnCalTemp")
+                              Press(f, "BtnCalHumi")
+                              Press(f, "BtnBack")
+                          Else
+                              opened.Add(f.GetType().Name)
+                              f.Close()
+                          End If
+                      End Sub)
+        Assert.Equal({"メーカー設定", "FrmCal_Temp", "FrmCal_Humi"}, opened)
+    End Sub
+
+    ''' <summary>
+    ''' Resets the coefficients, samples point 1 at the device's reading, point 2 at the second
+    ''' reading, computes and writes the coefficients; returns the window's result text.
+    ''' </summary>
+    Private Function Calibrate(f As Form, key As String, second As String) As String
+        Dim result As String = Nothing
+        TestEnv.Answering(
+            Sub()
+                f.Show()
+                Press(f, "BtnCoefsReset")
+                Press(f, "BtnStartStop_1")
+                TestEnv.ConnectDevice(key & "=" & second)
+                Press(f, "BtnStartStop_2")
+                Press(f, "BtnCal")
+                Press(f, "BtnSet")
+                result = f.Controls.Find(If(key = "temp", "TxtTempCoefs", "TxtHumiCoefs"), True).Single().Text
+                Press(f, "BtnOK")
+            End Sub, "Yes")
+        Return result
+    End Function
+
+    <Fact>
+    Public Sub TemperatureCalibrationWritesTheComputedCoefficients()
+        ' references 0 and 50 (the defaults) read as 24.0 and 49.0: a = 2, b = -48
+        Dim result = Calibrate(New FrmCal_Temp, "temp", "49.0")
+        Assert.Contains("a1,2", result)
+        Assert.Contains("b1,-48", result)
+        Assert.StartsWith("0,1000," & GetHexString(2.0!) & "," & GetHexString(-48.0!) & ",", TestEnv.DeviceValue("temp_coefs"))
+    End Sub
+
+    <Fact>
+    Public Sub HumidityCalibrationWritesTheComputedCoefficients()
+        ' references 0 and 60 (the defaults) read as 45.0 and 75.0: a = 2, b = -90
+        Dim result = Calibrate(New FrmCal_Humi, "humi", "75.0")
+        Assert.Contains("a1,2", result)
+        Assert.Contains("b1,-90", result)
+        Assert.StartsWith("0,1000," & GetHexString(2.0!) & "," & GetHexString(-90.0!) & ",", TestEnv.DeviceValue("humi_coefs"))
+    End Sub
+
+End Class
