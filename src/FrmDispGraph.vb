@@ -826,7 +826,10 @@ Public Class FrmDispGraph
     '   備考    : なし
     '=====================================================================================*/
     Private Sub PrtPreview_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles prtPreview.Load
-        Dim ts As ToolStrip = CType(prtPreview.Controls(1), ToolStrip)
+        ' Mono's preview holds a ToolBar, not a ToolStrip, at Controls(0) and keeps its own print
+        ' button; only a ToolStrip at Controls(1) gets the replacement below.
+        Dim ts As ToolStrip = TryCast(prtPreview.Controls(1), ToolStrip)
+        If ts Is Nothing Then Exit Sub
         Dim ResImage As Image = ts.Items(0).Image
 
         Dim tsb As New ToolStripButton()
@@ -837,8 +840,7 @@ Public Class FrmDispGraph
         tsb.Size = New Size(23, 22)
         tsb.Text = "プリンタ選択"
         ' Replaces the preview's own first toolbar button with one that has the same image and
-        ' goes through Print_Start, so printing from the preview always shows the PrintDialog. The
-        ' code expects Controls(1) to be the ToolStrip.
+        ' goes through Print_Start, so printing from the preview always shows the PrintDialog.
         ts.Items.RemoveAt(0)
         ts.Items.Insert(0, tsb)
         AddHandler tsb.Click, AddressOf Print_Start

@@ -404,9 +404,10 @@ Public Class FrmFilemanage
     End Sub
 
     Private Sub PrtPreView_Load(sender As Object, e As EventArgs) Handles prtPreView.Load
-        ' Assumes Controls(1) of the preview dialog is its ToolStrip and that item 0 is the print
-        ' button. DirectCast throws if that layout differs.
-        Dim toolstrip As ToolStrip = DirectCast(prtPreView.Controls(1), ToolStrip)
+        ' Where Controls(1) of the preview dialog is its ToolStrip, item 0 is the print button.
+        ' Mono's preview holds a ToolBar instead and keeps its own print button.
+        Dim toolstrip As ToolStrip = TryCast(prtPreView.Controls(1), ToolStrip)
+        If toolstrip Is Nothing Then Exit Sub
         Dim img As Image = toolstrip.Items(0).Image
 
         Dim newIem As New ToolStripButton With {

@@ -135,6 +135,35 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
+    Public Sub ASavedLogIsListedLoadedBackAndDeleted()
+        Click(main.BtnGetInfo)
+        main.DgvLogFile.CurrentCell = main.DgvLogFile.Rows(0).Cells(0)
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.DgvLogFile, {New DataGridViewCellEventArgs(0, 0)})
+        Click(main.BtnGetLogData, "Yes", Sub(f) f.Close())
+        LogFileInfo.MeasureLocation = "倉庫"
+        LogFileInfo.Comment = {"一行目", "二行目"}
+        Save_LogData(IO.Path.Combine("C:\VALRAVIA\Data", "log1.csv"), LogFileInfo, MeasureData)
+
+        Dim details As String() = Nothing
+        Dim listed As New List(Of String)
+        Dim shown = Click(main.BtnFileManage, "Yes",
+                          Sub(f)
+                              Dim m = DirectCast(f, FrmFilemanage)
+                              listed.AddRange(m.lstDataFile.Items.Cast(Of String))
+                              m.lstDataFile.SelectedIndex = 0
+                              details = {m.lblStartDateTime.Text, m.lblMeasureLocation.Text, m.lblComment.Text}
+                              m.BtnFileDelete.PerformClick()
+                              listed.Add(m.lstDataFile.Items.Count.ToString())
+                              m.BtnReturn.PerformClick()
+                          End Sub)
+        Assert.Equal({"log1.csv", "0"}, listed)
+        Assert.Equal({"2026年12月14日 09時00分00秒", "倉庫", "一行目" & vbCrLf & "二行目" & vbCrLf}, details)
+        Assert.Equal(4, MeasureData.Length)
+        Assert.Equal(9.0!, MeasureData(3).Co)
+        Assert.Empty(IO.Directory.GetFiles("C:\VALRAVIA\Data", "*.csv"))
+    End Sub
+
+    <Fact>
     Public Sub AReplyThatNeverComesTimesOut()
         Assert.Equal(0, CInt(Comm_DeviceCheck()))
         Dim reply = "unchanged"
