@@ -61,6 +61,10 @@ Public Class FrmDataInfo
             .EditMode = DataGridViewEditMode.EditOnEnter
             .ReadOnly = True
             .ReadOnly = False
+            ' Setting ReadOnly to True clears the designer's read-only columns and rows in .NET, not
+            ' in Mono, so they are cleared here as well.
+            For Each column As DataGridViewColumn In .Columns : column.ReadOnly = False : Next
+            For Each row As DataGridViewRow In .Rows : row.ReadOnly = False : Next
 
             ' The No and date-time columns stay read-only even though the grid itself is editable.
             .Columns(0).ReadOnly = True

@@ -10,7 +10,7 @@ Public Class DeviceTests
     Private ReadOnly main As FrmMain
 
     Public Sub New()
-        TestEnv.ClearRegistry()
+        TestEnv.FreshStart()
         TestEnv.ConnectDevice()
         TestEnv.Answering(Sub() MyProject.Forms.FrmMain.Show())
         main = MyProject.Forms.FrmMain

@@ -10,7 +10,7 @@ Public Class SetupTests
     Private ReadOnly main As FrmMain
 
     Public Sub New()
-        TestEnv.ClearRegistry()
+        TestEnv.FreshStart()
         TestEnv.ConnectDevice()
         SaveSetting("VALRAVIA", "SYSTEM", "Pwd", "sst")
         SaveSetting("VALRAVIA", "SYSTEM", "TempSampleTime", "5")

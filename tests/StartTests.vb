@@ -4,7 +4,7 @@ Imports VALRAVIA.My
 Public Class StartTests
 
     Public Sub New()
-        TestEnv.ClearRegistry()
+        TestEnv.FreshStart()
     End Sub
 
     Private Shared Function StartMain() As List(Of String)

@@ -20,10 +20,15 @@ Friend Module TestEnv
         IO.Directory.SetCurrentDirectory(home)
     End Sub
 
-    ''' <summary>Removes every saved setting of the program.</summary>
-    Public Sub ClearRegistry()
+    ''' <summary>
+    ''' Removes every saved setting and the data folder of the program, and its settings in memory,
+    ''' as a new start of the program finds them.
+    ''' </summary>
+    Public Sub FreshStart()
         Init()
+        SetData = New ClsSetData
         If GetAllSettings("VALRAVIA", "SYSTEM") IsNot Nothing Then DeleteSetting("VALRAVIA")
+        If IO.Directory.Exists("C:\VALRAVIA\Data") Then IO.Directory.Delete("C:\VALRAVIA\Data", True)
     End Sub
 
     ''' <summary>
@@ -55,13 +60,19 @@ Friend Module TestEnv
     ''' button where there is none of that name). Each other modal window that opens is handed to
     ''' onDialog, which must close it. Returns "caption|text" of every message box shown.
     ''' </summary>
+    ''' <summary>How many Answering calls are running; only the innermost one answers.</summary>
+    Private depth As Integer
+
     Public Function Answering(action As Action, Optional answer As String = "OK", Optional onDialog As Action(Of Form) = Nothing) As List(Of String)
         Dim shown As New List(Of String)
         Dim handled As New HashSet(Of Form)
         Dim failure As Exception = Nothing
+        depth += 1
+        Dim level = depth
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick,
             Sub()
+                If level <> depth Then Exit Sub
                 For Each f In Application.OpenForms.Cast(Of Form).ToList()
                     If handled.Contains(f) OrElse Not f.Visible Then Continue For
                     If f.GetType().Name = "MessageBoxForm" Then
@@ -81,7 +92,7 @@ Friend Module TestEnv
                                               onDialog(f)
                                           Catch ex As Exception
                                               failure = ex
-                                              f.Dispose()
+                                              f.Close()
                                           End Try
                                       End Sub)
                     End If
@@ -91,6 +102,7 @@ Friend Module TestEnv
         Try
             action()
         Finally
+            depth -= 1
             timer.Stop()
             timer.Dispose()
         End Try
