@@ -31,6 +31,18 @@ Public Class SetupTests
         DirectCast(Find(f, name), Button).PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' Presses ファイル保存 twice, cancelling the save dialog and then saving; returns the texts of
+    ''' the messages shown and of the file written.
+    ''' </summary>
+    Private Shared Function SaveResult(f As Form) As String()
+        Dim answer = Function(button As String) New Action(Of Form)(Sub(dialog) dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = button).PerformClick())
+        Dim shown = TestEnv.Answering(Sub() Press(f, "BtnFileSave"), onDialog:=answer("Cancel"))
+        shown.AddRange(TestEnv.Answering(Sub() Press(f, "BtnFileSave"), onDialog:=answer("Save")))
+        Dim saved = IO.Directory.GetFiles("C:\VALRAVIA\Data", "*.csv").Single()
+        Return {shown(0).Split("|"c)(1), shown(1).Split("|"c)(1), IO.File.ReadAllText(saved)}
+    End Function
+
     <Fact>
     Public Sub LoggingSettingsGoToTheRegistryAndTheDevice()
         Dim start = Now.Date.AddDays(1).AddHours(9)
@@ -64,6 +76,7 @@ Public Class SetupTests
     Public Sub AdjustmentSamplesTheDeviceAndSendsTheCorrection()
         Dim a As New FrmAdjust
         Dim readings As String() = Nothing
+        Dim saved As String() = Nothing
         Dim result As String = Nothing
         TestEnv.Answering(
             Sub()
@@ -81,6 +94,7 @@ Public Class SetupTests
                 a.UdCo2StdGas.Value = 450D
                 a.BtnAdjust.PerformClick()
                 result = a.TxtCoefs.Text
+                saved = SaveResult(a)
                 a.BtnOK.PerformClick()
             End Sub, "Yes")
         Assert.Equal({"8.5", "415"}, readings)
@@ -89,6 +103,9 @@ Public Class SetupTests
         Assert.Equal("1.500", TestEnv.DeviceValue("co_correction"))
         Assert.Equal("450", TestEnv.DeviceValue("co2_reference"))
         Assert.Equal("450", GetSetting("VALRAVIA", "SYSTEM", "Co2StdGas"))
+        Assert.Equal("ファイル保存をキャンセルしました。", saved(0))
+        Assert.Equal("補正データを保存しました。", saved(1))
+        Assert.Contains("1.500", saved(2))
     End Sub
 
     <Fact>
@@ -112,10 +129,12 @@ Public Class SetupTests
 
     ''' <summary>
     ''' Resets the coefficients, samples point 1 at the device's reading, point 2 at the second
-    ''' reading, computes and writes the coefficients; returns the window's result text.
+    ''' reading, computes and writes the coefficients and saves the result file; returns the
+    ''' window's result text.
     ''' </summary>
     Private Function Calibrate(f As Form, key As String, second As String) As String
         Dim result As String = Nothing
+        Dim saved As String() = Nothing
         TestEnv.Answering(
             Sub()
                 f.Show()
@@ -126,8 +145,11 @@ Public Class SetupTests
                 Press(f, "BtnCal")
                 Press(f, "BtnSet")
                 result = f.Controls.Find(If(key = "temp", "TxtTempCoefs", "TxtHumiCoefs"), True).Single().Text
+                saved = SaveResult(f)
                 Press(f, "BtnOK")
             End Sub, "Yes")
+        Assert.Equal({"ファイル保存をキャンセルしました。", "校正データを保存しました。"}, saved.Take(2))
+        Assert.Contains("a1,2", saved(2))
         Return result
     End Function
 
