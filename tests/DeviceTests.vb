@@ -139,10 +139,20 @@ Public Class DeviceTests
         Click(main.BtnGetInfo)
         main.DgvLogFile.CurrentCell = main.DgvLogFile.Rows(0).Cells(0)
         GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.DgvLogFile, {New DataGridViewCellEventArgs(0, 0)})
-        Click(main.BtnGetLogData, "Yes", Sub(f) f.Close())
-        LogFileInfo.MeasureLocation = "倉庫"
-        LogFileInfo.Comment = {"一行目", "二行目"}
-        Save_LogData(IO.Path.Combine("C:\VALRAVIA\Data", "log1.csv"), LogFileInfo, MeasureData)
+        ' the user fills in the file details and saves the log under a name of his own
+        Dim saved As List(Of String) = Nothing
+        Click(main.BtnGetLogData, "Yes", Sub(f)
+                                             Dim log = DirectCast(f, FrmLogData)
+                                             log.txtMeasureLocation.Text = "倉庫"
+                                             log.txtComment.Lines = {"一行目", "二行目"}
+                                             saved = TestEnv.Answering(Sub() log.btnFileSave.PerformClick(),
+                                                                       onDialog:=Sub(d)
+                                                                                     d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = "log1.csv"
+                                                                                     d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+                                                                                 End Sub)
+                                             f.Close()
+                                         End Sub)
+        Assert.Single(saved)
 
         Dim details As String() = Nothing
         Dim listed As New List(Of String)

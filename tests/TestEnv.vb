@@ -57,15 +57,16 @@ Friend Module TestEnv
 
     ''' <summary>
     ''' Runs an action and answers each message box it shows with the button named answer (the first
-    ''' button where there is none of that name). Each other modal window that opens is handed to
-    ''' onDialog, which must close it. Returns "caption|text" of every message box shown.
+    ''' button where there is none of that name). Each other modal window that it opens is handed
+    ''' to onDialog, which must close it. Returns "caption|text" of every message box shown.
     ''' </summary>
     ''' <summary>How many Answering calls are running; only the innermost one answers.</summary>
     Private depth As Integer
 
     Public Function Answering(action As Action, Optional answer As String = "OK", Optional onDialog As Action(Of Form) = Nothing) As List(Of String)
         Dim shown As New List(Of String)
-        Dim handled As New HashSet(Of Form)
+        ' windows already open belong to an outer call
+        Dim handled As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
         Dim failure As Exception = Nothing
         depth += 1
         Dim level = depth
