@@ -826,10 +826,14 @@ Public Class FrmDispGraph
     '   備考    : なし
     '=====================================================================================*/
     Private Sub PrtPreview_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles prtPreview.Load
-        ' Mono's preview holds a ToolBar, not a ToolStrip, at Controls(0) and keeps its own print
-        ' button; only a ToolStrip at Controls(1) gets the replacement below.
+        ' Mono's preview holds a ToolBar, not a ToolStrip, at Controls(0), whose print button
+        ' prints nothing; that button goes through Print_Start instead.
         Dim ts As ToolStrip = TryCast(prtPreview.Controls(1), ToolStrip)
-        If ts Is Nothing Then Exit Sub
+        If ts Is Nothing Then
+            RemoveHandler DirectCast(prtPreview.Controls(0), ToolBar).ButtonClick, AddressOf PrtPreview_ButtonClick
+            AddHandler DirectCast(prtPreview.Controls(0), ToolBar).ButtonClick, AddressOf PrtPreview_ButtonClick
+            Exit Sub
+        End If
         Dim ResImage As Image = ts.Items(0).Image
 
         Dim tsb As New ToolStripButton()
@@ -845,6 +849,13 @@ Public Class FrmDispGraph
         ts.Items.Insert(0, tsb)
         AddHandler tsb.Click, AddressOf Print_Start
 
+    End Sub
+    Private Sub PrtPreview_ButtonClick(ByVal sender As Object, ByVal e As ToolBarButtonClickEventArgs)
+        If e.Button Is DirectCast(sender, ToolBar).Buttons(0) Then
+            ' Mono's preview leaves its own print controller on the document, which prints nothing.
+            prtDocChart.PrintController = New Printing.StandardPrintController()
+            Print_Start(sender, e)
+        End If
     End Sub
     '/*=====================================================================================
     '   機能    : 印刷開始

@@ -405,9 +405,14 @@ Public Class FrmFilemanage
 
     Private Sub PrtPreView_Load(sender As Object, e As EventArgs) Handles prtPreView.Load
         ' Where Controls(1) of the preview dialog is its ToolStrip, item 0 is the print button.
-        ' Mono's preview holds a ToolBar instead and keeps its own print button.
+        ' Mono's preview holds a ToolBar at Controls(0) instead, whose print button prints nothing;
+        ' that button goes through Print_Start.
         Dim toolstrip As ToolStrip = TryCast(prtPreView.Controls(1), ToolStrip)
-        If toolstrip Is Nothing Then Exit Sub
+        If toolstrip Is Nothing Then
+            RemoveHandler DirectCast(prtPreView.Controls(0), ToolBar).ButtonClick, AddressOf PrtPreView_ButtonClick
+            AddHandler DirectCast(prtPreView.Controls(0), ToolBar).ButtonClick, AddressOf PrtPreView_ButtonClick
+            Exit Sub
+        End If
         Dim img As Image = toolstrip.Items(0).Image
 
         Dim newIem As New ToolStripButton With {
@@ -424,6 +429,14 @@ Public Class FrmFilemanage
         toolstrip.Items.Insert(0, newIem)
         AddHandler newIem.Click, AddressOf Print_Start
 
+    End Sub
+
+    Private Sub PrtPreView_ButtonClick(sender As Object, e As ToolBarButtonClickEventArgs)
+        If e.Button Is DirectCast(sender, ToolBar).Buttons(0) Then
+            ' Mono's preview leaves its own print controller on the document, which prints nothing.
+            prtFileDoc.PrintController = New Printing.StandardPrintController()
+            Print_Start(sender, e)
+        End If
     End Sub
 
     Private Sub Print_Start(ByVal sender As Object, ByVal e As EventArgs)

@@ -79,20 +79,31 @@ Public Class GraphTests
         Assert.Equal({"4", "0"}, {GetSetting("VALRAVIA", "SYSTEM", "Graph_CoRange"), GetSetting("VALRAVIA", "SYSTEM", "Graph_Co2Range")})
     End Sub
 
+    ''' <summary>
+    ''' Presses the preview's print button, confirms the printer dialog, and closes the preview.
+    ''' </summary>
+    Private Shared Sub PrintFromPreview(preview As Form)
+        Dim bar = preview.Controls.OfType(Of ToolBar)().Single()
+        TestEnv.Answering(Sub() GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bar, {New ToolBarButtonClickEventArgs(bar.Buttons(0))}),
+                          onDialog:=Sub(d) d.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick())
+        preview.Close()
+    End Sub
+
     <Fact>
     Public Sub GraphPrintRunsOnePagePerGraphPageAndRestoresThePageShown()
-        Dim pages As Integer
+        Dim pages As New List(Of Boolean)
         Dim after As String = Nothing
         Dim shown As List(Of String) = Nothing
         WithGraph(Sub(g)
                       g.BtnPage_Next.PerformClick()
                       ' the preview that the print button opens runs the document's pages
-                      AddHandler g.prtDocChart.PrintPage, Sub() pages += 1
-                      shown = TestEnv.Answering(Sub() g.btnPrint.PerformClick(), onDialog:=Sub(preview) preview.Close())
+                      AddHandler g.prtDocChart.PrintPage, Sub(d, e) pages.Add(DirectCast(d, PrintDocument).PrintController.IsPreview)
+                      shown = TestEnv.Answering(Sub() g.btnPrint.PerformClick(), onDialog:=AddressOf PrintFromPreview)
                       after = g.lblPage.Text & " " & Window(g)
                   End Sub)
         Assert.Empty(shown)
-        Assert.Equal(4, pages)
+        ' four pages in the preview, then four to the printer
+        Assert.Equal({True, True, True, True, False, False, False, False}, pages)
         Assert.Equal("2 / 4 10:00:00-11:00:00", after)
     End Sub
 
@@ -130,19 +141,21 @@ Public Class GraphTests
     End Function
 
     <Fact>
-    Public Sub FileInfoPrintShowsOnePageAndWrapsALongComment()
+    Public Sub FileInfoPrintShowsOnePagePrintsItAndWrapsALongComment()
         SaveLog("short")
-        Dim pages As Integer
+        Dim pages As New List(Of Boolean)
         Dim lines As New List(Of Integer)
         WithFile(Sub(m)
-                     AddHandler m.prtFileDoc.PrintPage, Sub() pages += 1
-                     TestEnv.Answering(Sub() m.BtnPrint.PerformClick(), onDialog:=Sub(preview) preview.Close())
-                     lines.Add(pages)
+                     AddHandler m.prtFileDoc.PrintPage, Sub(d, e) pages.Add(DirectCast(d, PrintDocument).PrintController.IsPreview)
+                     TestEnv.Answering(Sub() m.BtnPrint.PerformClick(), onDialog:=AddressOf PrintFromPreview)
+                     lines.Add(pages.Where(Function(preview) preview).Count())
+                     lines.Add(pages.Where(Function(preview) Not preview).Count())
                      lines.Add(PrintedLines(m.prtFileDoc))
                      LogFileInfo.Comment = {New String("x"c, 80)}
                      lines.Add(PrintedLines(m.prtFileDoc))
                  End Sub)
-        Assert.Equal({1, 17, 18}, lines)
+        ' one page in the preview, one to the printer
+        Assert.Equal({1, 1, 17, 18}, lines)
     End Sub
 
     <Fact>
