@@ -80,8 +80,9 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Inherits NamedCollection(Of Series)
 
         Public Overloads Function Add(ByVal name As String) As Series
-            Add = New Series With {.Name = name}
-            Add(Add)
+            Dim series As New Series With {.Name = name}
+            MyBase.Add(series)
+            Return series
         End Function
     End Class
 
