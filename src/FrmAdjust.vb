@@ -417,7 +417,7 @@ Public Class FrmAdjust
     Private Sub BtnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOK.Click
         '作業者名更新
         Call Update_OperatorInfo()
-        MyBase.Dispose()
+        MyBase.Close()
     End Sub
 #End Region
     Private Sub BtnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCancel.Click
@@ -426,7 +426,7 @@ Public Class FrmAdjust
         res = DispMessage_Query_AdjustCoCo2_Cancel()
 
         If res = MsgBoxResult.Yes Then
-            MyBase.Dispose()
+            MyBase.Close()
         End If
     End Sub
 

@@ -173,7 +173,7 @@ Public Class FrmCal_Humi
         Call MyDispMessage(EnumMSGID.MSGID_NO_SAMPLE)
 
         CboLineType.SelectedIndex = SetData.Humi_LineType
-        UdSampleTime.Value = Convert.ToDecimal(SetData.Temp_SampleTime)
+        UdSampleTime.Value = Convert.ToDecimal(SetData.Humi_SampleTime)
 
         Dim linetype As Integer
         Dim tmpcnt As Integer
@@ -630,7 +630,7 @@ Public Class FrmCal_Humi
     End Sub
     Private Sub BtnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnOK.Click
         Call Update_OperatorInfo()
-        Me.Dispose()
+        Me.Close()
     End Sub
     Private Sub BtnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnCancel.Click
         If DispMessage_Query_CalcHumi_Cancel() <> MsgBoxResult.Yes Then Exit Sub
@@ -647,7 +647,7 @@ Public Class FrmCal_Humi
                 myCalHumiFlag = False
             End If
         End If
-        Me.Dispose()
+        Me.Close()
     End Sub
 
 #End Region
@@ -894,7 +894,7 @@ FuncEnd:
     Private Sub Set_Prgbar()
         With PrgSampleTime
             .Enabled = True
-            .Maximum = SetData.Temp_SampleTime
+            .Maximum = SetData.Humi_SampleTime
             .Minimum = 0
             .Value = 0
         End With

@@ -700,9 +700,9 @@ Public Class FrmCal_Temp
     Private Sub BtnOK_Click(sender As Object, e As EventArgs) Handles BtnOK.Click
 
         Call Update_OperatorInfo()
-        ' Operator info is saved before the form is disposed. DefInstance then builds a new form
-        ' on its next access.
-        MyBase.Dispose()
+        ' Operator info is saved before the form closes. The caller disposes it, and DefInstance
+        ' then builds a new form on its next access.
+        MyBase.Close()
 
     End Sub
 
@@ -729,7 +729,7 @@ Public Class FrmCal_Temp
 
                 End If
             End If
-            MyBase.Dispose()
+            MyBase.Close()
         End If
 
     End Sub

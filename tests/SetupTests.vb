@@ -68,19 +68,25 @@ Public Class SetupTests
         Assert.Equal("True", GetSetting("VALRAVIA", "SYSTEM", "LoggingTimerFlag"))
     End Sub
 
-    ' The adjustment and calibration windows dispose themselves on OK, which Mono does not take
-    ' well inside ShowDialog under a test; they are shown here as their buttons show them, but
-    ' modeless.
+    ''' <summary>Whether the main window still opens a dialog: its version window shows and closes.</summary>
+    Private Function MainAnswers() As Boolean
+        Dim opened = False
+        TestEnv.Answering(Sub() main.BtnVersion.PerformClick(), onDialog:=Sub(f)
+                                                                              opened = True
+                                                                              f.Close()
+                                                                          End Sub)
+        Return opened
+    End Function
 
     <Fact>
     Public Sub AdjustmentSamplesTheDeviceAndSendsTheCorrection()
-        Dim a As New FrmAdjust
         Dim readings As String() = Nothing
         Dim saved As String() = Nothing
         Dim result As String = Nothing
         TestEnv.Answering(
-            Sub()
-                a.Show()
+            Sub() main.BtnAdjust.PerformClick(), "Yes",
+            Sub(f)
+                Dim a = DirectCast(f, FrmAdjust)
                 ' the user stops the sampling after a few readings
                 Dim stopper As New Timer With {.Interval = 2500}
                 AddHandler stopper.Tick, Sub()
@@ -96,7 +102,8 @@ Public Class SetupTests
                 result = a.TxtCoefs.Text
                 saved = SaveResult(a)
                 a.BtnOK.PerformClick()
-            End Sub, "Yes")
+            End Sub)
+        Assert.True(MainAnswers())
         Assert.Equal({"8.5", "415"}, readings)
         Assert.Contains("CO補正値：1.500", result)
         Assert.Contains("設定OK", result)
@@ -108,23 +115,57 @@ Public Class SetupTests
         Assert.Contains("1.500", saved(2))
     End Sub
 
-    <Fact>
-    Public Sub MakerMenuOpensBothCalibrationWindows()
-        Dim opened As New List(Of String)
+    ''' <summary>
+    ''' Opens the maker menu, presses the given buttons of it, each window they open handed to
+    ''' use, then 戻る; fails where the menu is left disabled.
+    ''' </summary>
+    Private Sub WithMakerMenu(use As Action(Of Form), ParamArray buttons As String())
         TestEnv.Answering(
-            Sub() main.BtnMakerSetup.PerformClick(),
-            onDialog:=Sub(f)
-                          If TypeOf f Is FrmMakerSetup Then
-                              opened.Add(f.Text)
-                              Press(f, "BtnCalTemp")
-                              Press(f, "BtnCalHumi")
-                              Press(f, "BtnBack")
-                          Else
-                              opened.Add(f.GetType().Name)
-                              f.Close()
-                          End If
-                      End Sub)
-        Assert.Equal({"メーカー設定", "FrmCal_Temp", "FrmCal_Humi"}, opened)
+            Sub() main.BtnMakerSetup.PerformClick(), "Yes",
+            Sub(f)
+                If TypeOf f Is FrmMakerSetup Then
+                    For Each button In buttons
+                        Assert.True(f.Enabled)
+                        Press(f, button)
+                    Next
+                    Press(f, "BtnBack")
+                Else
+                    use(f)
+                End If
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AdjustmentCancelReturnsToTheMainWindow()
+        TestEnv.Answering(Sub() main.BtnAdjust.PerformClick(), "Yes", Sub(f) Press(f, "BtnCancel"))
+        Assert.True(MainAnswers())
+    End Sub
+
+    <Fact>
+    Public Sub MakerMenuOpensBothCalibrationWindowsAndTakesClicksAfterEach()
+        Dim opened As New List(Of String)
+        WithMakerMenu(Sub(f)
+                          opened.Add(f.GetType().Name)
+                          Press(f, "BtnCancel")
+                      End Sub, "BtnCalTemp", "BtnCalHumi")
+        Assert.Equal({"FrmCal_Temp", "FrmCal_Humi"}, opened)
+        Assert.True(MainAnswers())
+    End Sub
+
+    <Fact>
+    Public Sub HumidityCalibrationSamplesForItsOwnSampleTime()
+        SetData.Humi_SampleTime = 6
+        Dim shown As New List(Of Decimal)
+        WithMakerMenu(Sub(f)
+                          Dim h = DirectCast(f, FrmCal_Humi)
+                          shown.Add(h.UdSampleTime.Value)
+                          Press(f, "BtnCoefsReset")
+                          Press(f, "BtnStartStop_1")
+                          shown.Add(h.PrgSampleTime.Maximum)
+                          Press(f, "BtnCancel")
+                      End Sub, "BtnCalHumi")
+        ' the box and the progress bar of the sampling
+        Assert.Equal({6D, 6D}, shown)
     End Sub
 
     ''' <summary>
@@ -132,12 +173,11 @@ Public Class SetupTests
     ''' reading, computes and writes the coefficients and saves the result file; returns the
     ''' window's result text.
     ''' </summary>
-    Private Function Calibrate(f As Form, key As String, second As String) As String
+    Private Function Calibrate(button As String, key As String, second As String) As String
         Dim result As String = Nothing
         Dim saved As String() = Nothing
-        TestEnv.Answering(
-            Sub()
-                f.Show()
+        WithMakerMenu(
+            Sub(f)
                 Press(f, "BtnCoefsReset")
                 Press(f, "BtnStartStop_1")
                 TestEnv.ConnectDevice(key & "=" & second)
@@ -147,7 +187,8 @@ Public Class SetupTests
                 result = f.Controls.Find(If(key = "temp", "TxtTempCoefs", "TxtHumiCoefs"), True).Single().Text
                 saved = SaveResult(f)
                 Press(f, "BtnOK")
-            End Sub, "Yes")
+            End Sub, button)
+        Assert.True(MainAnswers())
         Assert.Equal({"ファイル保存をキャンセルしました。", "校正データを保存しました。"}, saved.Take(2))
         Assert.Contains("a1,2", saved(2))
         Return result
@@ -156,7 +197,7 @@ Public Class SetupTests
     <Fact>
     Public Sub TemperatureCalibrationWritesTheComputedCoefficients()
         ' references 0 and 50 (the defaults) read as 24.0 and 49.0: a = 2, b = -48
-        Dim result = Calibrate(New FrmCal_Temp, "temp", "49.0")
+        Dim result = Calibrate("BtnCalTemp", "temp", "49.0")
         Assert.Contains("a1,2", result)
         Assert.Contains("b1,-48", result)
         Assert.StartsWith("0,1000," & GetHexString(2.0!) & "," & GetHexString(-48.0!) & ",", TestEnv.DeviceValue("temp_coefs"))
@@ -165,7 +206,7 @@ Public Class SetupTests
     <Fact>
     Public Sub HumidityCalibrationWritesTheComputedCoefficients()
         ' references 0 and 60 (the defaults) read as 45.0 and 75.0: a = 2, b = -90
-        Dim result = Calibrate(New FrmCal_Humi, "humi", "75.0")
+        Dim result = Calibrate("BtnCalHumi", "humi", "75.0")
         Assert.Contains("a1,2", result)
         Assert.Contains("b1,-90", result)
         Assert.StartsWith("0,1000," & GetHexString(2.0!) & "," & GetHexString(-90.0!) & ",", TestEnv.DeviceValue("humi_coefs"))

@@ -91,9 +91,17 @@ Friend Module TestEnv
                         f.BeginInvoke(Sub()
                                           Try
                                               onDialog(f)
+                                              If f.IsDisposed Then Throw New InvalidOperationException(f.Name & " disposed itself inside ShowDialog")
                                           Catch ex As Exception
                                               failure = ex
-                                              f.Close()
+                                              ' Mono ends no modal loop of a window disposed inside
+                                              ' it, and closes no window left disabled.
+                                              If f.IsDisposed Then
+                                                  GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("PostQuitMessage", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {0})
+                                              Else
+                                                  f.Enabled = True
+                                                  f.Close()
+                                              End If
                                           End Try
                                       End Sub)
                     End If
