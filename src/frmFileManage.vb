@@ -76,10 +76,10 @@ Public Class FrmFilemanage
 
             End If
 
-            ' ボタンを有効にする
-            BtnFileDelete.Enabled = True
-            BtnDispGraph.Enabled = True
-            BtnPrint.Enabled = True
+            ' ボタンを有効にする (a refused or unreadable file leaves only Return enabled)
+            BtnFileDelete.Enabled = (GetResult = 0)
+            BtnDispGraph.Enabled = (GetResult = 0)
+            BtnPrint.Enabled = (GetResult = 0)
             BtnReturn.Enabled = True
 
         End If

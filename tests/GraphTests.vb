@@ -129,6 +129,24 @@ Public Class GraphTests
                           End Sub)
     End Sub
 
+    <Fact>
+    Public Sub AForeignFileLeavesOnlyReturnEnabled()
+        SaveLog()
+        IO.File.WriteAllText(IO.Path.Combine("C:\VALRAVIA\Data", "other.csv"), "OTHER,1,2")
+        Dim enabled As New List(Of String)
+        Dim shown = TestEnv.Answering(Sub() main.BtnFileManage.PerformClick(), "Yes",
+                                      Sub(f)
+                                          Dim m = DirectCast(f, FrmFilemanage)
+                                          For Each name In {"other.csv", "log3.csv"}
+                                              m.lstDataFile.SelectedItem = name
+                                              enabled.Add(String.Join(" ", {m.BtnFileDelete, m.BtnDispGraph, m.BtnPrint, m.BtnReturn}.Select(Function(b) b.Enabled)))
+                                          Next
+                                          m.BtnReturn.PerformClick()
+                                      End Sub)
+        Assert.Equal({"False False False True", "True True True True"}, enabled)
+        Assert.Single(shown)
+    End Sub
+
     ''' <summary>The rows of a printed page that hold any ink.</summary>
     Private Shared Function PrintedLines(document As PrintDocument) As Integer
         Using sheet As New Bitmap(850, 1100), g = Graphics.FromImage(sheet)
