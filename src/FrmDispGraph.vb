@@ -853,8 +853,11 @@ Public Class FrmDispGraph
     Private Sub PrtPreview_ButtonClick(ByVal sender As Object, ByVal e As ToolBarButtonClickEventArgs)
         If e.Button Is DirectCast(sender, ToolBar).Buttons(0) Then
             ' Mono's preview leaves its own print controller on the document, which prints nothing.
+            ' Mono's PrintDialog wraps the one set here, and Mono's preview keeps such a wrapper,
+            ' so the document is left without one for the next preview to set its own.
             prtDocChart.PrintController = New Printing.StandardPrintController()
             Print_Start(sender, e)
+            prtDocChart.PrintController = Nothing
         End If
     End Sub
     '/*=====================================================================================
@@ -899,6 +902,7 @@ Public Class FrmDispGraph
     Private Sub PrtDocChart_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles prtDocChart.BeginPrint
         ' Every print or preview pass starts from the first page, whatever page is on screen.
         Page = 0
+        AxisX_Min_Update()
     End Sub
 
     '/*=====================================================================================

@@ -312,10 +312,6 @@ Public Class FrmFilemanage
                 e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
                 PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
-                StrMessage = "終了日時　　　　："
-                e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
-
-                PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
                 StrMessage = "終了時間　　　　："
                 e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
             Else
@@ -434,8 +430,11 @@ Public Class FrmFilemanage
     Private Sub PrtPreView_ButtonClick(sender As Object, e As ToolBarButtonClickEventArgs)
         If e.Button Is DirectCast(sender, ToolBar).Buttons(0) Then
             ' Mono's preview leaves its own print controller on the document, which prints nothing.
+            ' Mono's PrintDialog wraps the one set here, and Mono's preview keeps such a wrapper,
+            ' so the document is left without one for the next preview to set its own.
             prtFileDoc.PrintController = New Printing.StandardPrintController()
             Print_Start(sender, e)
+            prtFileDoc.PrintController = Nothing
         End If
     End Sub
 

@@ -92,18 +92,24 @@ Public Class GraphTests
     <Fact>
     Public Sub GraphPrintRunsOnePagePerGraphPageAndRestoresThePageShown()
         Dim pages As New List(Of Boolean)
+        Dim firstSheets As New List(Of String)
         Dim after As String = Nothing
         Dim shown As List(Of String) = Nothing
         WithGraph(Sub(g)
                       g.BtnPage_Next.PerformClick()
                       ' the preview that the print button opens runs the document's pages
                       AddHandler g.prtDocChart.PrintPage, Sub(d, e) pages.Add(DirectCast(d, PrintDocument).PrintController.IsPreview)
+                      AddHandler g.prtDocChart.BeginPrint, Sub(d, e) firstSheets.Add(Window(g))
                       shown = TestEnv.Answering(Sub() g.btnPrint.PerformClick(), onDialog:=AddressOf PrintFromPreview)
                       after = g.lblPage.Text & " " & Window(g)
+                      ' a second preview in the same window prints nothing by itself
+                      shown.AddRange(TestEnv.Answering(Sub() g.btnPrint.PerformClick(), onDialog:=Sub(p) p.Close()))
                   End Sub)
         Assert.Empty(shown)
-        ' four pages in the preview, then four to the printer
-        Assert.Equal({True, True, True, True, False, False, False, False}, pages)
+        ' four pages in the preview, four to the printer, four in the second preview
+        Assert.Equal({True, True, True, True, False, False, False, False, True, True, True, True}, pages)
+        ' every pass starts at page 1, also the print from the preview while page 2 is shown
+        Assert.Equal({"09:00:00-10:00:00", "09:00:00-10:00:00", "09:00:00-10:00:00"}, firstSheets)
         Assert.Equal("2 / 4 10:00:00-11:00:00", after)
     End Sub
 
@@ -159,21 +165,23 @@ Public Class GraphTests
     End Function
 
     <Fact>
-    Public Sub FileInfoPrintShowsOnePagePrintsItAndWrapsALongComment()
+    Public Sub FileInfoPrintShowsOnePagePrintsItOnceAndWrapsALongComment()
         SaveLog("short")
         Dim pages As New List(Of Boolean)
         Dim lines As New List(Of Integer)
         WithFile(Sub(m)
                      AddHandler m.prtFileDoc.PrintPage, Sub(d, e) pages.Add(DirectCast(d, PrintDocument).PrintController.IsPreview)
                      TestEnv.Answering(Sub() m.BtnPrint.PerformClick(), onDialog:=AddressOf PrintFromPreview)
+                     TestEnv.Answering(Sub() m.BtnPrint.PerformClick(), onDialog:=Sub(p) p.Close())
                      lines.Add(pages.Where(Function(preview) preview).Count())
                      lines.Add(pages.Where(Function(preview) Not preview).Count())
                      lines.Add(PrintedLines(m.prtFileDoc))
                      LogFileInfo.Comment = {New String("x"c, 80)}
                      lines.Add(PrintedLines(m.prtFileDoc))
                  End Sub)
-        ' one page in the preview, one to the printer
-        Assert.Equal({1, 1, 17, 18}, lines)
+        ' one page in each of two previews, one to the printer; each label of the manual-logging
+        ' file once
+        Assert.Equal({2, 1, 16, 17}, lines)
     End Sub
 
     <Fact>
