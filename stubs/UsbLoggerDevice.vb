@@ -70,7 +70,7 @@ Module UsbLoggerDevice
         Dim frame = request.Substring(stx, eot - stx)
         request = request.Substring(eot + 1)
         Dim etx = frame.LastIndexOf(BCC_ETX)
-        If etx < 0 OrElse frame.Substring(etx + 1) <> CalcBcc(frame.Substring(0, etx + 1)) Then
+        If etx < 0 OrElse frame.Substring(etx + 1) <> Bcc(frame.Substring(0, etx + 1)) Then
             Answer(STATUS_FORMAT)
         Else
             Execute(frame.Substring(1, etx - 1))
@@ -93,8 +93,20 @@ Module UsbLoggerDevice
             body &= "," & field
         Next
         body &= BCC_ETX
-        reply &= body & CalcBcc(body) & BCC_EOT
+        reply &= body & Bcc(body) & BCC_EOT
     End Sub
+
+    ''' <summary>
+    ''' The BCC of a frame from STX to ETX: the low byte of the negated sum of the characters
+    ''' between them, as two hex digits, for a frame of any length.
+    ''' </summary>
+    Private Function Bcc(ByVal frame As String) As String
+        Dim sum As Integer
+        For Each c In frame.Substring(1, frame.Length - 2)
+            sum += Asc(c)
+        Next
+        Return Right("00" & Hex(-sum And &HFF), 2)
+    End Function
 
     Private Sub Execute(ByVal command As String)
         Dim name = Left(command, 3)

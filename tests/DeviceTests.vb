@@ -135,6 +135,24 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
+    Public Sub ALogOfADayDownloadsWhole()
+        Dim start = New Date(2026, 12, 13)
+        IO.File.AppendAllLines(TestEnv.ConnectDevice(), {"file=60,0,0,261213000000,0,261214000000,1440,0,0,1"}.Concat(
+                               Enumerable.Range(0, 1440).Select(Function(i) "rec=" & start.AddMinutes(i).ToString("yyMMddHHmmss") & ",85,415,240,450,0")))
+        Click(main.BtnGetInfo)
+        main.DgvLogFile.CurrentCell = main.DgvLogFile.Rows(2).Cells(0)
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.DgvLogFile, {New DataGridViewCellEventArgs(0, 2)})
+        Dim rows As New List(Of String)
+        Click(main.BtnGetLogData, "Yes", Sub(f)
+                                              Dim grid = DirectCast(f, FrmLogData).DgvMeasureData
+                                              rows.Add(grid.Rows.Count.ToString())
+                                              rows.Add(grid.Rows(1439).Cells(1).FormattedValue.ToString())
+                                              f.Close()
+                                          End Sub)
+        Assert.Equal({"1440", "2026/12/13 23:59:00"}, rows)
+    End Sub
+
+    <Fact>
     Public Sub ASavedLogIsListedLoadedBackAndDeleted()
         Click(main.BtnGetInfo)
         main.DgvLogFile.CurrentCell = main.DgvLogFile.Rows(0).Cells(0)

@@ -64,8 +64,12 @@ Public Class GraphTests
                       Assert.Equal(3, Values(g, "温度").Length)
                       Assert.Equal(3, Values(g, "湿度").Length)
                       seen.Add(g.lblPage.Text & " " & Window(g))
+                      ' the chart paints the new page by itself
+                      Dim painted As String = Nothing
+                      AddHandler g.Chart1.Paint, Sub() painted = Window(g)
                       g.BtnPage_Last.PerformClick()
-                      seen.Add(g.lblPage.Text & " " & Window(g))
+                      Application.DoEvents()
+                      seen.Add(g.lblPage.Text & " " & painted)
                       g.BtnPage_Prev.PerformClick()
                       seen.Add(g.lblPage.Text & " " & Window(g))
                       g.CboTimeAxis.SelectedIndex = 1
@@ -77,6 +81,22 @@ Public Class GraphTests
         Assert.Equal({"1 / 4 09:00:00-10:00:00", "4 / 4 12:00:00-13:00:00", "3 / 4 11:00:00-12:00:00",
                       "1 / 1 09:00:00-13:00:00", "5 10000"}, seen)
         Assert.Equal({"4", "0"}, {GetSetting("VALRAVIA", "SYSTEM", "Graph_CoRange"), GetSetting("VALRAVIA", "SYSTEM", "Graph_Co2Range")})
+    End Sub
+
+    <Fact>
+    Public Sub BothPanesShareOneTimeScale()
+        Dim firstX As New List(Of Integer)
+        WithGraph(Sub(g)
+                      g.CboTimeAxis.SelectedIndex = 1
+                      Using sheet As New Bitmap(1000, 800), canvas = Graphics.FromImage(sheet)
+                          g.Chart1.Printing.PrintPaint(canvas, New Rectangle(0, 0, 1000, 800))
+                          ' where the CO2 line and the temperature line start, both at 09:30
+                          For Each line In {Color.Green, Color.Red}
+                              firstX.Add(Enumerable.Range(0, 1000).First(Function(x) Enumerable.Range(0, 800).Any(Function(y) sheet.GetPixel(x, y).ToArgb() = line.ToArgb())))
+                          Next
+                      End Using
+                  End Sub)
+        Assert.InRange(firstX(1), firstX(0) - 1, firstX(0) + 1)
     End Sub
 
     ''' <summary>

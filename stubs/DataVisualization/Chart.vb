@@ -4,9 +4,10 @@ Imports System.Linq
 ''' <summary>
 ''' STAND-IN for System.Windows.Forms.DataVisualization.Charting, whose Mono build is a shell that
 ''' throws NotImplementedException. It holds only what FrmDispGraph and FrmDataInfo use: chart
-''' areas at their Position (percent of the chart), each series drawn as a line scaled to its
-''' area's X axis and to its Y or Y2 axis, the axis limits as labels and the titles' texts. The
-''' designer's other settings are kept as plain properties that nothing reads.
+''' areas at their Position (percent of the chart), the plot at InnerPlotPosition and aligned with
+''' AlignWithChartArea, each series drawn as a line scaled to its area's X axis and to its Y or Y2
+''' axis, the axis limits as labels and the titles' texts; a change of an axis limit redraws the
+''' chart. The designer's other settings are kept as plain properties that nothing reads.
 ''' </summary>
 Namespace System.Windows.Forms.DataVisualization.Charting
 
@@ -65,6 +66,14 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     Public Class NamedCollection(Of T As ChartNamedElement)
         Inherits ObjectModel.Collection(Of T)
 
+        ''' <summary>The chart that holds these elements.</summary>
+        Friend Owner As Chart
+
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As T)
+            item.Chart = Owner
+            MyBase.InsertItem(index, item)
+        End Sub
+
         Default Public Overloads ReadOnly Property Item(ByVal name As String) As T
             Get
                 Return Me.First(Function(e) e.Name = name)
@@ -74,6 +83,12 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
     Public MustInherit Class ChartNamedElement
         Public Property Name As String = ""
+        Friend Chart As Chart
+
+        ''' <summary>Redraws the chart that holds this element.</summary>
+        Friend Sub Redraw()
+            If Chart IsNot Nothing Then Chart.Invalidate()
+        End Sub
     End Class
 
     Public Class SeriesCollection
@@ -143,9 +158,35 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     End Class
 
     Public Class Axis
+        Private ReadOnly area As ChartArea
+        Private myMinimum As Double = Double.NaN
+        Private myMaximum As Double = Double.NaN
+
+        Friend Sub New(ByVal area As ChartArea)
+            Me.area = area
+        End Sub
+
+        Public Property Minimum As Double
+            Get
+                Return myMinimum
+            End Get
+            Set(ByVal value As Double)
+                myMinimum = value
+                area.Redraw()
+            End Set
+        End Property
+
+        Public Property Maximum As Double
+            Get
+                Return myMaximum
+            End Get
+            Set(ByVal value As Double)
+                myMaximum = value
+                area.Redraw()
+            End Set
+        End Property
+
         Public Property Enabled As AxisEnabled
-        Public Property Minimum As Double = Double.NaN
-        Public Property Maximum As Double = Double.NaN
         Public Property Interval As Double
         Public Property IntervalType As DateTimeIntervalType
         Public Property IntervalOffset As Double
@@ -184,10 +225,10 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Inherits ChartNamedElement
         Public Property AlignWithChartArea As String = ""
         Public Property AlignmentStyle As AreaAlignmentStyles
-        Public Property AxisX As New Axis
-        Public Property AxisX2 As New Axis
-        Public Property AxisY As New Axis
-        Public Property AxisY2 As New Axis
+        Public Property AxisX As New Axis(Me)
+        Public Property AxisX2 As New Axis(Me)
+        Public Property AxisY As New Axis(Me)
+        Public Property AxisY2 As New Axis(Me)
         Public Property BorderColor As Color = Color.Black
         Public Property BorderDashStyle As ChartDashStyle
         Public Property BorderWidth As Integer = 1
@@ -282,6 +323,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
         Public Sub New()
             Printing = New PrintingManager(Me)
+            ChartAreas.Owner = Me
             DoubleBuffered = True
             BackColor = Color.White
         End Sub
@@ -320,7 +362,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Friend Sub Draw(ByVal g As Graphics, ByVal bounds As Rectangle)
             Using font As New Font(FontFamily.GenericSansSerif, 8)
                 For Each area In ChartAreas
-                    Dim plot = area.Position.ToRectangle(bounds)
+                    Dim plot = PlotRectangle(area, bounds)
                     Using pen As New Pen(area.BorderColor, area.BorderWidth)
                         g.DrawRectangle(pen, plot.X, plot.Y, plot.Width, plot.Height)
                     End Using
@@ -342,6 +384,22 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Next
             End Using
         End Sub
+
+        ''' <summary>
+        ''' The plot of an area: its Position in bounds, InnerPlotPosition inside that unless Auto,
+        ''' and the left and width of the plot of the area it aligns with.
+        ''' </summary>
+        Private Function PlotRectangle(ByVal area As ChartArea, ByVal bounds As RectangleF) As RectangleF
+            Dim plot = area.Position.ToRectangle(bounds)
+            If Not area.InnerPlotPosition.Auto Then plot = area.InnerPlotPosition.ToRectangle(plot)
+            Dim other = ChartAreas.FirstOrDefault(Function(a) a.Name = area.AlignWithChartArea)
+            If other IsNot Nothing Then
+                Dim aligned = PlotRectangle(other, bounds)
+                plot.X = aligned.X
+                plot.Width = aligned.Width
+            End If
+            Return plot
+        End Function
 
         Private Shared Function Scale(ByVal p As DataPoint, ByVal xAxis As Axis, ByVal yAxis As Axis, ByVal plot As RectangleF) As PointF
             Dim x = plot.Left + CSng((p.XValue - xAxis.Minimum) / (xAxis.Maximum - xAxis.Minimum) * plot.Width)
