@@ -472,8 +472,8 @@ Public Class FrmAdjust
         RetryCount = 0
         Result = -1
 
-        ' Any response other than OK repeats the send. Only timeouts are counted, and the third
-        ' ends the loop with Result 0.
+        ' A timeout repeats the send, and the third ends the loop with Result 0. Any other
+        ' response ends it at once.
         Do
             Application.DoEvents()
 
@@ -489,8 +489,10 @@ Public Class FrmAdjust
                     Result = 1
                 Case EnumCOMM_RESPONSE.COMM_RES_ERROR_EEPROM
                     Result = 0
+                Case Else
+                    Result = 0
             End Select
-        Loop While ret <> EnumCOMM_RESPONSE.COMM_RES_OK
+        Loop While ret = EnumCOMM_RESPONSE.COMM_RES_TIMEOUT
 
         If ret = EnumCOMM_RESPONSE.COMM_RES_TIMEOUT Then
             Result = 0
@@ -521,7 +523,7 @@ Public Class FrmAdjust
         Result = -1
 
         ' Same retry rule as CoSpan_Init: three timeouts stop the loop, and any other non-OK
-        ' response sends again.
+        ' response stops it at once.
         Do
             Application.DoEvents()
 
@@ -538,8 +540,10 @@ Public Class FrmAdjust
                 Case EnumCOMM_RESPONSE.COMM_RES_ERROR_EEPROM
                     Result = 0
                     Call MyDispMessage(EnumMSGID.MSGID_ERROR_CAL_CO2)
+                Case Else
+                    Result = 0
             End Select
-        Loop While ret <> EnumCOMM_RESPONSE.COMM_RES_OK
+        Loop While ret = EnumCOMM_RESPONSE.COMM_RES_TIMEOUT
 
         If ret = EnumCOMM_RESPONSE.COMM_RES_TIMEOUT Then
             Result = 0
@@ -547,7 +551,7 @@ Public Class FrmAdjust
 
         Call DispMessage_Finish_Co2StdGasSet(Result)
 
-        Call MyDispMessage(EnumMSGID.MSGID_FINISH_CAL_CO2)
+        Call MyDispMessage(If(Result = 1, EnumMSGID.MSGID_FINISH_CAL_CO2, EnumMSGID.MSGID_ERROR_CAL_CO2))
 
         Call Usb_DeviceClose()
 

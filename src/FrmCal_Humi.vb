@@ -674,8 +674,8 @@ Public Class FrmCal_Humi
         Return commStatus
     End Function
     ''' <summary>
-    ''' Returns 1 once Comm_WHC answers OK. Returns 0 when the device check fails or a third timeout
-    ''' ends the loop. The USB link is closed on every path.
+    ''' Returns 1 once Comm_WHC answers OK. Returns 0 when the device check fails, a third timeout
+    ''' ends the loop or the write fails otherwise. The USB link is closed on every path.
     ''' </summary>
     Private Function Set_HumiCoefs() As Integer
         Dim retVal As Integer
@@ -707,11 +707,11 @@ Public Class FrmCal_Humi
                     If RetryCount >= 3S Then Exit Do
 
                 Case Else
-                    ' 処理なし
+                    retVal = 0
 
             End Select
 
-        Loop While myStatus <> EnumCOMM_RESPONSE.COMM_RES_OK
+        Loop While myStatus = EnumCOMM_RESPONSE.COMM_RES_TIMEOUT
 
         If myStatus = EnumCOMM_RESPONSE.COMM_RES_TIMEOUT Then
             retVal = 0
@@ -724,7 +724,7 @@ Public Class FrmCal_Humi
         myCalHumiFlag = False
 
         Call DispMessage_Finish_HumiCoefsSet(retVal)
-        Call MyDispMessage(EnumMSGID.MSGID_FINISH_HUMI_COEFS)
+        Call MyDispMessage(If(retVal = 1, EnumMSGID.MSGID_FINISH_HUMI_COEFS, EnumMSGID.MSGID_ERROR_HUMI_COEFS))
 FuncEnd:
         Call Usb_DeviceClose()
 

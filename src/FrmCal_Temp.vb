@@ -767,8 +767,7 @@ Public Class FrmCal_Temp
 
     ''' <summary>
     ''' This returns 1 when the device accepts the coefficients and 0 on a failed device check, an
-    ''' EEPROM error or three timeouts. ret stays -1 if the reply is none of the handled responses.
-    ''' USB is closed in every path.
+    ''' EEPROM error, three timeouts or any other failed write. USB is closed in every path.
     ''' </summary>
     Private Function Set_TempCoefs() As Integer
 
@@ -796,6 +795,8 @@ Public Class FrmCal_Temp
                         Case EnumCOMM_RESPONSE.COMM_RES_ERROR_EEPROM
                             ret = 0
                             Call MyDispMessage(EnumMSGID.MSGID_ERROR_TEMP_COEFS)
+                        Case Else
+                            ret = 0
                     End Select
                 Else
                     RetryCount += 1
@@ -803,7 +804,7 @@ Public Class FrmCal_Temp
                         Exit Do
                     End If
                 End If
-            Loop While rtn
+            Loop While rtn = EnumCOMM_RESPONSE.COMM_RES_TIMEOUT
 
             If rtn = EnumCOMM_RESPONSE.COMM_RES_TIMEOUT Then
                 ret = 0
@@ -817,7 +818,7 @@ Public Class FrmCal_Temp
 
             Call DispMessage_Finish_TempCoefsSet(ret)
 
-            Call MyDispMessage(EnumMSGID.MSGID_FINISH_TEMP_COEFS)
+            Call MyDispMessage(If(ret = 1, EnumMSGID.MSGID_FINISH_TEMP_COEFS, EnumMSGID.MSGID_ERROR_TEMP_COEFS))
         End If
 
 

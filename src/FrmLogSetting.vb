@@ -188,8 +188,8 @@ SkipSub:
             End If
         End If
 
-        ' Only an OK response ends this loop. A timeout counts toward the limit of 3, and any
-        ' other response repeats the request without counting.
+        ' An OK response ends this loop. A timeout counts toward the limit of 3, and any other
+        ' response is a communication error that ends the setting.
         Do
             Application.DoEvents()
 
@@ -203,8 +203,7 @@ SkipSub:
                 RetryCount += 1
                 If RetryCount >= 3 Then
                     DispMessage_Error_NoResponse()
-                    ' Exit Do still goes on to send the logging settings.
-                    Exit Do
+                    GoTo SkipReadCalibrationData
                 End If
             ElseIf ret = EnumCOMM_RESPONSE.COMM_RES_OK Then
                 ' The status is the second character of the first comma-separated field of the
@@ -215,6 +214,9 @@ SkipSub:
                     Case EnumDEVICE_STATUS_CODE.DEVICE_STATUS_ERROR
                         DispMessage_Error_SetClock()
                 End Select
+            Else
+                DispMessage_Error_CommIo()
+                GoTo SkipReadCalibrationData
             End If
 
         Loop Until ret = EnumCOMM_RESPONSE.COMM_RES_OK
@@ -239,6 +241,9 @@ SkipSub:
                     Case EnumDEVICE_STATUS_CODE.DEVICE_STATUS_ERROR
                         DispMessage_Error_SetLogging()
                 End Select
+            Else
+                DispMessage_Error_CommIo()
+                GoTo SkipReadCalibrationData
             End If
         Loop Until ret = EnumCOMM_RESPONSE.COMM_RES_OK
 

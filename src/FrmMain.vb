@@ -172,6 +172,9 @@ Public Class FrmMain
                             DispMessage_Error_NoResponse()
                             Exit Do
                         End If
+                    Case Else
+                        DispMessage_Error_CommIo()
+                        Exit Do
                 End Select
             Loop
         End If
@@ -216,6 +219,9 @@ Public Class FrmMain
                             DispMessage_Error_NoResponse()
                             Exit Do
                         End If
+                    Case Else
+                        DispMessage_Error_CommIo()
+                        Exit Do
                 End Select
             Loop
         End If
@@ -260,6 +266,9 @@ Public Class FrmMain
                             DispMessage_Error_NoResponse()
                             Exit Do
                         End If
+                    Case Else
+                        DispMessage_Error_CommIo()
+                        Exit Do
                 End Select
             Loop
         End If
@@ -360,6 +369,9 @@ Public Class FrmMain
                             DispMessage_Error_NoResponse()
                             Exit Do
                         End If
+                    Case Else
+                        DispMessage_Error_CommIo()
+                        Exit Do
                 End Select
             Loop
 
@@ -394,6 +406,9 @@ Public Class FrmMain
                             DispMessage_Error_NoResponse()
                             Exit Do
                         End If
+                    Case Else
+                        DispMessage_Error_CommIo()
+                        Exit Do
                 End Select
             Loop
 
@@ -476,6 +491,11 @@ Public Class FrmMain
                                     PnlProgress.Visible = False
                                     GoTo COMM_END
                                 End If
+                            Case Else
+                                TmrTick.Stop()
+                                PnlProgress.Visible = False
+                                DispMessage_Error_CommIo()
+                                GoTo COMM_END
                         End Select
                     Loop
 
@@ -541,6 +561,9 @@ COMM_END:
                                 DispMessage_Error_NoResponse()
                                 Exit Do
                             End If
+                        Case Else
+                            DispMessage_Error_CommIo()
+                            Exit Do
                     End Select
                 Loop
 
@@ -595,6 +618,9 @@ COMM_END:
                             DispMessage_Error_NoResponse()
                             Exit Do
                         End If
+                    Case Else
+                        DispMessage_Error_CommIo()
+                        Exit Do
                 End Select
             Loop
 
@@ -629,6 +655,9 @@ COMM_END:
                             DispMessage_Error_NoResponse()
                             Exit Do
                         End If
+                    Case Else
+                        DispMessage_Error_CommIo()
+                        Exit Do
                 End Select
             Loop
 

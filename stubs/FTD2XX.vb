@@ -1,7 +1,8 @@
 ''' <summary>
 ''' STAND-IN for the FTDI D2XX driver (a Windows DLL that cannot be had here): the functions that
 ''' ClsUsb and UsbModule call, with the D2XX status numbering. Behind it is at most one device, the
-''' USB logger stand-in of UsbLoggerDevice.vb, whose description is COMM-01.
+''' USB logger stand-in of UsbLoggerDevice.vb, whose description is COMM-01. An open device that
+''' has been pulled out since (its memory file gone) answers reads and writes with FT_IO_ERROR.
 ''' </summary>
 Module FTD2XX
 
@@ -18,8 +19,9 @@ Module FTD2XX
     Private Const FT_OPEN_BY_DESCRIPTION As Integer = 2
 
     Private Function Opened(ByVal handle As Integer) As FT_RESULT_t
-        If handle = DEVICE_HANDLE AndAlso UsbLoggerDevice.IsOpen Then Return FT_RESULT_t.FT_OK
-        Return FT_RESULT_t.FT_INVALID_HANDLE
+        If handle <> DEVICE_HANDLE OrElse Not UsbLoggerDevice.IsOpen Then Return FT_RESULT_t.FT_INVALID_HANDLE
+        If Not UsbLoggerDevice.IsConnected Then Return FT_RESULT_t.FT_IO_ERROR
+        Return FT_RESULT_t.FT_OK
     End Function
 
     Private Function Open(ByRef handle As Integer) As FT_RESULT_t
@@ -56,7 +58,7 @@ Module FTD2XX
 
     Public Function FT_Close(ByVal handle As Integer) As FT_RESULT_t
         FT_Close = Opened(handle)
-        If FT_Close = FT_RESULT_t.FT_OK Then UsbLoggerDevice.Close()
+        If FT_Close <> FT_RESULT_t.FT_INVALID_HANDLE Then UsbLoggerDevice.Close()
     End Function
 
     Public Function FT_Purge(ByVal handle As Integer, ByVal mask As Integer) As FT_RESULT_t

@@ -96,6 +96,15 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
+    Public Sub ADevicePulledOutEndsASetWithACommunicationError()
+        main.OptLedOFF.Checked = True
+        Dim shown = TestEnv.Answering(Sub() TestEnv.Unplugged(Sub() main.BtnLedSet.PerformClick()))
+        Assert.Equal({"通信エラー|通信中にエラーが発生しました" & vbCrLf & "通信を中止します。"}, shown)
+        Assert.Equal("1", TestEnv.DeviceValue("led"))
+        Assert.True(main.BtnLedSet.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub ALoggingDeviceRefusesTheSetsAndTheErase()
         TestEnv.ConnectDevice("logging=1")
         Dim before = IO.File.ReadAllText(Environment.GetEnvironmentVariable("VALRAVIA_DEVICE"))

@@ -47,6 +47,7 @@ Public Class SetupTests
     Public Sub LoggingSettingsGoToTheRegistryAndTheDevice()
         Dim start = Now.Date.AddDays(1).AddHours(9)
         Dim lastSave As String = Nothing
+        Dim pulledOut As List(Of String) = Nothing
         Dim shown = TestEnv.Answering(
             Sub() main.BtnLogSetting.PerformClick(),
             onDialog:=Sub(f)
@@ -58,11 +59,13 @@ Public Class SetupTests
                           s.OptLogTime.Checked = True
                           s.UdLogTime.Value = 30
                           lastSave = s.LblLastSaveDateTime.Text
+                          pulledOut = TestEnv.Answering(Sub() TestEnv.Unplugged(Sub() s.BtnSet.PerformClick()))
                           s.BtnSet.PerformClick()
                           s.BtnBack.PerformClick()
                       End Sub)
         Assert.Equal(start.AddMinutes(30).ToString("yyyy/MM/dd HH:mm:ss"), lastSave)
         Assert.Single(shown)
+        Assert.Equal({"通信エラー|通信中にエラーが発生しました" & vbCrLf & "通信を中止します。"}, pulledOut)
         Assert.Equal({"10", "1", "1", start.ToString("yyMMddHHmmss"), "1", "30"},
                      {"interval", "timer", "dateenable", "start", "endselect", "time"}.Select(AddressOf TestEnv.DeviceValue))
         Assert.Equal("True", GetSetting("VALRAVIA", "SYSTEM", "LoggingTimerFlag"))
@@ -83,6 +86,7 @@ Public Class SetupTests
         Dim readings As String() = Nothing
         Dim saved As String() = Nothing
         Dim result As String = Nothing
+        Dim pulledOut As List(Of String) = Nothing
         TestEnv.Answering(
             Sub() main.BtnAdjust.PerformClick(), "Yes",
             Sub(f)
@@ -101,6 +105,10 @@ Public Class SetupTests
                 a.BtnAdjust.PerformClick()
                 result = a.TxtCoefs.Text
                 saved = SaveResult(a)
+                pulledOut = TestEnv.Answering(Sub()
+                                                  TestEnv.Unplugged(Sub() a.BtnCo_CoefsInit.PerformClick())
+                                                  TestEnv.Unplugged(Sub() a.BtnCo2Adjust.PerformClick())
+                                              End Sub)
                 a.BtnOK.PerformClick()
             End Sub)
         Assert.True(MainAnswers())
@@ -113,6 +121,9 @@ Public Class SetupTests
         Assert.Equal("ファイル保存をキャンセルしました。", saved(0))
         Assert.Equal("補正データを保存しました。", saved(1))
         Assert.Contains("1.500", saved(2))
+        ' with the device pulled out, the span reset and the CO2 setting each end as NG
+        Assert.Equal({"CO補正値初期化", "基準ガス濃度設定"}, pulledOut.Select(Function(s) s.Split("|"c)(0)))
+        Assert.All(pulledOut, Sub(s) Assert.EndsWith("設定結果：NG" & vbCrLf, s))
     End Sub
 
     ''' <summary>
@@ -176,6 +187,7 @@ Public Class SetupTests
     Private Function Calibrate(button As String, key As String, second As String) As String
         Dim result As String = Nothing
         Dim saved As String() = Nothing
+        Dim pulledOut As List(Of String) = Nothing
         WithMakerMenu(
             Sub(f)
                 Press(f, "BtnCoefsReset")
@@ -183,6 +195,7 @@ Public Class SetupTests
                 TestEnv.ConnectDevice(key & "=" & second)
                 Press(f, "BtnStartStop_2")
                 Press(f, "BtnCal")
+                pulledOut = TestEnv.Answering(Sub() TestEnv.Unplugged(Sub() Press(f, "BtnSet")))
                 Press(f, "BtnSet")
                 result = f.Controls.Find(If(key = "temp", "TxtTempCoefs", "TxtHumiCoefs"), True).Single().Text
                 saved = SaveResult(f)
@@ -191,6 +204,8 @@ Public Class SetupTests
         Assert.True(MainAnswers())
         Assert.Equal({"ファイル保存をキャンセルしました。", "校正データを保存しました。"}, saved.Take(2))
         Assert.Contains("a1,2", saved(2))
+        ' a write to a device pulled out ends as NG
+        Assert.EndsWith("設定結果：NG" & vbCrLf, pulledOut.Single())
         Return result
     End Function
 

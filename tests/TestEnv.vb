@@ -56,6 +56,36 @@ Friend Module TestEnv
     End Function
 
     ''' <summary>
+    ''' Runs an action with the device pulled out once the program has opened it: at the first
+    ''' message that the action pumps. It comes back after two seconds, so that a step that would
+    ''' wait for it for ever goes on, and at the latest when the action ends.
+    ''' </summary>
+    Public Sub Unplugged(action As Action)
+        Dim path = Environment.GetEnvironmentVariable("VALRAVIA_DEVICE")
+        Dim plugIn = Sub()
+                         If IO.File.Exists(path & ".out") Then IO.File.Move(path & ".out", path)
+                     End Sub
+        Dim back As New Timer With {.Interval = 2000}
+        AddHandler back.Tick, Sub()
+                                  back.Stop()
+                                  plugIn()
+                              End Sub
+        Dim ended = False
+        Application.OpenForms.Cast(Of Form).Last().BeginInvoke(Sub()
+                                                                   If ended Then Exit Sub
+                                                                   IO.File.Move(path, path & ".out")
+                                                                   back.Start()
+                                                               End Sub)
+        Try
+            action()
+        Finally
+            ended = True
+            back.Dispose()
+            plugIn()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Runs an action and answers each message box it shows with the button named answer (the first
     ''' button where there is none of that name). Each other modal window that it opens is handed
     ''' to onDialog, which must close it. Returns "caption|text" of every message box shown.
