@@ -466,7 +466,7 @@ Public Class FrmCal_Humi
         Dim pointNum As Integer
         Dim tmpstr As String
         Dim delta As Single
-        Dim coefref As Integer
+        Dim coefref As Single
 
         ' pointNum runs from 2 to 6, following the line type.
         pointNum = CboLineType.SelectedIndex + 2
@@ -494,12 +494,12 @@ Public Class FrmCal_Humi
             End If
         Next
 
-        ' Reference values must rise from point 1 upward. Each is compared with the previous value
-        ' rounded to an integer, and a failure stops before SetData or the file buffer is touched.
-        coefref = CInt(CType(TxtStdHumi(1).Text, Single))
+        ' Reference values must rise from point 1 upward. Each is compared with the previous value,
+        ' and a failure stops before SetData or the file buffer is touched.
+        coefref = Humi_Std(1)
         For i = 2 To pointNum
-            If coefref < CType(TxtStdHumi(i).Text, Single) Then
-                coefref = CInt(CType(TxtStdHumi(i).Text, Single))
+            If coefref < Humi_Std(i) Then
+                coefref = Humi_Std(i)
             Else
                 '基準値設定不良
                 Call DispMessage_Error_MultiPoint_StdHumi_Setting()
@@ -507,7 +507,7 @@ Public Class FrmCal_Humi
             End If
         Next
 
-        For i = 1 To 6
+        For i = 1 To pointNum
             SetData.StdHumi(i) = Humi_Std(i)
         Next
         Call Reg_Save_StdHumi()

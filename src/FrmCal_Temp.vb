@@ -492,7 +492,7 @@ Public Class FrmCal_Temp
 
 
         Dim ii As Integer
-        Dim tempstd As Integer
+        Dim tempstd As Single
         Dim calobj As Integer
         Dim buf_std As Single
         Dim buf As String
@@ -527,13 +527,13 @@ Public Class FrmCal_Temp
         Next
 
         ' 最低の基準値
-        tempstd = CInt(CSng(TxtStdTemp(1).Text))
+        tempstd = Temp_Std(1)
         ' Reference values must increase from point 1 upward. Otherwise an error is shown and no
         ' coefficients are produced or saved.
         For ii = 2 To calobj
 
-            If tempstd < CSng(TxtStdTemp(ii).Text) Then
-                tempstd = CInt(CSng(TxtStdTemp(ii).Text))
+            If tempstd < Temp_Std(ii) Then
+                tempstd = Temp_Std(ii)
             Else
                 DispMessage_Error_MultiPoint_StdTemp_Setting()
                 Exit Sub
@@ -542,8 +542,8 @@ Public Class FrmCal_Temp
 
         Next
 
-        ' All six stored reference values are copied, including those of unused points.
-        For ii = 1 To 6
+        ' The reference values of the points in use are stored; unused points keep theirs.
+        For ii = 1 To calobj
             ' 絶対に大きな数字の間に小さな数字を入れない
 
             buf_std = Temp_Std(ii)

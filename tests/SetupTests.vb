@@ -209,6 +209,33 @@ Public Class SetupTests
         Return result
     End Function
 
+    ''' <summary>
+    ''' Raises the line type to three points, whose third reference box is still blank, types the
+    ''' three readings by hand and computes; returns the captions of the messages shown.
+    ''' </summary>
+    Private Function ComputeWithABlankReference(button As String, quantity As String) As IEnumerable(Of String)
+        Dim shown As List(Of String) = Nothing
+        Dim hidden = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        WithMakerMenu(Sub(f)
+                          DirectCast(Find(f, "CboLineType"), ComboBox).SelectedIndex = 1
+                          GetType(Control).GetMethod("OnClick", hidden).Invoke(Find(f, "LblMeasure" & quantity & "Title"), {EventArgs.Empty})
+                          For i = 1 To 3
+                              Dim box = Find(f, "Txt" & quantity & "_" & i)
+                              box.Text = (10 * i).ToString()
+                              GetType(Control).GetMethod("OnValidating", hidden).Invoke(box, {New ComponentModel.CancelEventArgs()})
+                          Next
+                          shown = TestEnv.Answering(Sub() Press(f, "BtnCal"))
+                          Press(f, "BtnCancel")
+                      End Sub, button)
+        Return shown.Select(Function(s) s.Split("|"c)(0))
+    End Function
+
+    <Fact>
+    Public Sub ABlankReferenceCountsAsZeroAndIsRefusedOutOfOrder()
+        Assert.Equal({"設定エラー(基準温度)"}, ComputeWithABlankReference("BtnCalTemp", "Temp"))
+        Assert.Equal({"設定エラー(基準湿度)"}, ComputeWithABlankReference("BtnCalHumi", "Humi"))
+    End Sub
+
     <Fact>
     Public Sub TemperatureCalibrationWritesTheComputedCoefficients()
         ' references 0 and 50 (the defaults) read as 24.0 and 49.0: a = 2, b = -48
