@@ -3,7 +3,7 @@ Imports System.ComponentModel
 Public Class FrmCal_Humi
 
 #Region "フォーム変数"
-    Private Shared m_vb6FormDefInstance As FrmCal_Temp
+    Private Shared m_vb6FormDefInstance As FrmCal_Humi
     Private Shared m_InitializingDefInstance As Boolean
 
     Private myFormLoadFlag As Boolean
@@ -47,16 +47,16 @@ Public Class FrmCal_Humi
     Private BtnStartStop() As Button
 #End Region
 
-    Public Shared Property DefInstance() As FrmCal_Temp
+    Public Shared Property DefInstance() As FrmCal_Humi
         Get
             If m_vb6FormDefInstance Is Nothing OrElse m_vb6FormDefInstance.IsDisposed Then
                 m_InitializingDefInstance = True
-                m_vb6FormDefInstance = New FrmCal_Temp()
+                m_vb6FormDefInstance = New FrmCal_Humi()
                 m_InitializingDefInstance = False
             End If
             DefInstance = m_vb6FormDefInstance
         End Get
-        Set(value As FrmCal_Temp)
+        Set(value As FrmCal_Humi)
             m_vb6FormDefInstance = value
         End Set
     End Property
@@ -1002,8 +1002,9 @@ FuncEnd:
                 mySampleStatus = EnumSampleStatus.mcSAMPLE_ERROR_STOP
             End If
 
-            ' The run ends by elapsed seconds, not by the number of readings taken.
-            If mySampleTime >= mySampleTime_Limit Then
+            ' The run ends by elapsed seconds, not by the number of readings taken, unless it
+            ' was stopped or failed first.
+            If mySampleStatus = EnumSampleStatus.mcSAMPLE_BUSY AndAlso mySampleTime >= mySampleTime_Limit Then
                 mySampleStatus = EnumSampleStatus.mcSAMPLE_NONE
             End If
 

@@ -1167,9 +1167,10 @@ Public Class FrmCal_Temp
                     mySampleStatus = EnumSampleStatus.mcSAMPLE_ERROR_STOP
                 End If
 
-                ' The loop ends once the 1 s sample timer has counted up to the sample time.
-                ' Status NONE then falls to Case Else below, where the average is computed.
-                If mySampleTime >= mySampleTime_Limit Then
+                ' The loop ends once the 1 s sample timer has counted up to the sample time,
+                ' unless it was stopped or failed first. Status NONE then falls to Case Else
+                ' below, where the average is computed.
+                If mySampleStatus = EnumSampleStatus.mcSAMPLE_BUSY AndAlso mySampleTime >= mySampleTime_Limit Then
                     ' サンプリング終了
                     mySampleStatus = EnumSampleStatus.mcSAMPLE_NONE
                 End If

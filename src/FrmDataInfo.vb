@@ -137,8 +137,13 @@ Public Class FrmDataInfo
 
                 End If
 
+            ' Columns 4 (temperature) and 5 (humidity) refuse non-numeric text without a message.
             Case 4
 
+                If Not IsNumeric(dataCell.EditedFormattedValue) Then
+                    e.Cancel = True
+                    Exit Select
+                End If
                 Graph_DataSet.Tables(0).Rows(dataCell.RowIndex).Item(3) = dataCell.Value
                 EditMeasureData(dataCell.RowIndex).Temp = CSng(dataCell.Value)
 
@@ -147,6 +152,10 @@ Public Class FrmDataInfo
 
             Case 5
 
+                If Not IsNumeric(dataCell.EditedFormattedValue) Then
+                    e.Cancel = True
+                    Exit Select
+                End If
                 Graph_DataSet.Tables(0).Rows(dataCell.RowIndex).Item(4) = dataCell.Value
                 EditMeasureData(dataCell.RowIndex).Humi = CSng(dataCell.Value)
 

@@ -265,7 +265,7 @@ Partial Class FrmDispGraph
         ChartArea1.AxisX.Enabled = System.Windows.Forms.DataVisualization.Charting.AxisEnabled.[False]
         ChartArea1.AxisX.IntervalAutoMode = System.Windows.Forms.DataVisualization.Charting.IntervalAutoMode.VariableCount
         ChartArea1.AxisX.IsMarksNextToAxis = False
-        ChartArea1.AxisX.LabelStyle.Format = "dd日 HH:MM"
+        ChartArea1.AxisX.LabelStyle.Format = "dd日 HH:mm"
         ChartArea1.AxisX.LabelStyle.Interval = 0R
         ChartArea1.AxisX.LabelStyle.IntervalOffset = 0R
         ChartArea1.AxisX.LabelStyle.IntervalOffsetType = System.Windows.Forms.DataVisualization.Charting.DateTimeIntervalType.Auto
@@ -353,7 +353,7 @@ Partial Class FrmDispGraph
         ChartArea1.Position.X = 5.0!
         ChartArea1.Position.Y = 10.0!
         ChartArea2.AlignmentStyle = System.Windows.Forms.DataVisualization.Charting.AreaAlignmentStyles.PlotPosition
-        ChartArea2.AxisX.LabelStyle.Format = "dd日 HH:MM"
+        ChartArea2.AxisX.LabelStyle.Format = "dd日 HH:mm"
         ChartArea2.AxisX.MajorGrid.Interval = 720R
         ChartArea2.AxisX.MajorGrid.LineWidth = 2
         ChartArea2.AxisX2.Enabled = System.Windows.Forms.DataVisualization.Charting.AxisEnabled.[False]

@@ -161,9 +161,9 @@ Module modConvert
         Dim ts As System.Text.Encoding
         ts = System.Text.Encoding.GetEncoding("Shift-JIS")
         Dim bytes() As Byte = ts.GetBytes(str)
-        ' Only a size beyond the whole byte length is cut back to the rest from start: "ABCDE",
-        ' start 2, size 10 gives "BCDE".
-        If bytes.Length < size Then size = bytes.Length - start + 1
+        ' A size reaching past the end is cut back to the rest from start: "ABCDE", start 2,
+        ' size 10 gives "BCDE", and start 4, size 3 gives "DE".
+        If bytes.Length - start + 1 < size Then size = bytes.Length - start + 1
         Return ts.GetString(bytes, start - 1, size)
     End Function
 

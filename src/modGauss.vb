@@ -136,6 +136,9 @@ Module modGauss
 
         Next k
 
+        ' The last pivot is checked like the others.
+        If (Math.Abs(MAT(N + 1, N + 1)) < EPS) Then chk = 0
+
         '後退代入
         If (chk = 1) Then
 
