@@ -966,6 +966,7 @@ Public Class FrmAdjust
 
                         ret = 0
                     Catch ex As Exception
+                        FileClose(fileno)
                         ret = 1
                     End Try
                 Case Windows.Forms.DialogResult.Cancel

@@ -1254,6 +1254,7 @@ FuncEnd:
 
                         retStatus = 0
                     Catch ex As Exception
+                        FileClose(FileNumber)
                         retStatus = 1
                     End Try
 

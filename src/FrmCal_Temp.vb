@@ -1451,6 +1451,7 @@ Public Class FrmCal_Temp
                         Call Reg_Save_DataSaveFolder()
                         FileResult_DataSave = 0
                     Catch e As Exception
+                        FileClose(fileno)
                         FileResult_DataSave = 1
                     End Try
                 Case Windows.Forms.DialogResult.Cancel

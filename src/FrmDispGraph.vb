@@ -1067,5 +1067,6 @@ Public Class FrmDispGraph
                 AxisX_Min_Update()
             End If
         End If
+        font.Dispose()
     End Sub
 End Class

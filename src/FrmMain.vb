@@ -321,7 +321,7 @@ Public Class FrmMain
                         ' UBound(rdt)=13だとCCS-1
                         If UBound(rdt) = 13 Then
                             ' "VELRANEX"がある場合 VELRANEX-1判断
-                            If Trim(rdt(13).Substring(0, "VELRANEX".Length)) = "VELRANEX" Then
+                            If Trim(Strings.Left(rdt(13), "VELRANEX".Length)) = "VELRANEX" Then
                                 With DeviceInfo
                                     ' The status digit is parsed, but every value is accepted
                                     ' here.

@@ -396,6 +396,7 @@ Public Class FrmFilemanage
 
         ' All data fits on one page; nothing here carries over to a next page.
         e.HasMorePages = False
+        PrintFont.Dispose()
 
     End Sub
 

@@ -197,10 +197,11 @@ Module modLogDataFile
                     Case "保存ファイル名"           'ファイル名
 
                     Case "測定場所"
-                        LogFileInfo.MeasureLocation = Buff(1)
+                        ' The whole rest of the line after the key, commas in the value included.
+                        LogFileInfo.MeasureLocation = strReadBuff(Count).Substring(Buff(0).Length + 1)
 
                     Case "記録者"
-                        LogFileInfo.Person = Buff(1)
+                        LogFileInfo.Person = strReadBuff(Count).Substring(Buff(0).Length + 1)
 
                     Case "備考"
                         ' "備考,a,b" gives Length 3 and Comment(0 To 1). A lone "備考" gives
