@@ -191,8 +191,8 @@ Module modLogDataFile
 
                 Buff = strReadBuff(Count).Split(CChar(","))
 
-                ' Every key line except 備考 needs a comma. Otherwise Buff(1) throws and the whole
-                ' load returns 1.
+                ' Every key line except 備考 needs a comma. Otherwise reading its value throws and
+                ' the whole load returns 1.
                 Select Case Buff(0)
                     Case "保存ファイル名"           'ファイル名
 
