@@ -145,11 +145,11 @@ Friend Class ClsUsb
 	Public Function Send(ByVal strSendData As String) As Integer
 		
 		Dim BytesWritten As Integer
-		Dim len_Renamed As Integer
+		Dim SendLength As Integer
 		
-		len_Renamed = Len(strSendData)
+		SendLength = Len(strSendData)
 		
-		FT_IoStatus = FTD2XX.FT_Write_String(myHandle, strSendData, len_Renamed, BytesWritten)
+		FT_IoStatus = FTD2XX.FT_Write_String(myHandle, strSendData, SendLength, BytesWritten)
 		' The driver status is kept for SendStatus. The return value is the byte count written,
 		' which can be below the string length.
 		mySendStatus = FT_IoStatus

@@ -45,7 +45,7 @@ Public NotInheritable Class FrmAbout
 
     End Sub
 
-    Private Sub BtnOK_Click_1(sender As Object, e As EventArgs) Handles btnOK.Click
+    Private Sub BtnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         Close()
     End Sub
 End Class

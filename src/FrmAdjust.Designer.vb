@@ -41,7 +41,7 @@ Partial Class FrmAdjust
     Friend WithEvents LblMeasureCo2 As System.Windows.Forms.Label
     Friend WithEvents GrpCo As System.Windows.Forms.GroupBox
     Friend WithEvents LblMeasureCo As System.Windows.Forms.Label
-    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents LblStdCoTitle As System.Windows.Forms.Label
     Friend WithEvents UdCoStdGas As System.Windows.Forms.NumericUpDown
     Friend WithEvents LblCalStdCoUnit As System.Windows.Forms.Label
     Friend WithEvents LblMeasureCoUnit As System.Windows.Forms.Label
@@ -81,7 +81,7 @@ Partial Class FrmAdjust
         Me.BtnCancel = New System.Windows.Forms.Button()
         Me.GrpCo = New System.Windows.Forms.GroupBox()
         Me.LblMeasureCo = New System.Windows.Forms.Label()
-        Me.Label2 = New System.Windows.Forms.Label()
+        Me.LblStdCoTitle = New System.Windows.Forms.Label()
         Me.UdCoStdGas = New System.Windows.Forms.NumericUpDown()
         Me.LblCalStdCoUnit = New System.Windows.Forms.Label()
         Me.LblMeasureCoUnit = New System.Windows.Forms.Label()
@@ -316,7 +316,7 @@ Partial Class FrmAdjust
         'GrpCo
         '
         Me.GrpCo.Controls.Add(Me.LblMeasureCo)
-        Me.GrpCo.Controls.Add(Me.Label2)
+        Me.GrpCo.Controls.Add(Me.LblStdCoTitle)
         Me.GrpCo.Controls.Add(Me.UdCoStdGas)
         Me.GrpCo.Controls.Add(Me.LblCalStdCoUnit)
         Me.GrpCo.Controls.Add(Me.LblMeasureCoUnit)
@@ -338,14 +338,14 @@ Partial Class FrmAdjust
         Me.LblMeasureCo.TabIndex = 312
         Me.LblMeasureCo.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'Label2
+        'LblStdCoTitle
         '
-        Me.Label2.Location = New System.Drawing.Point(6, 78)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(86, 26)
-        Me.Label2.TabIndex = 303
-        Me.Label2.Text = "基準ガス濃度"
-        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.LblStdCoTitle.Location = New System.Drawing.Point(6, 78)
+        Me.LblStdCoTitle.Name = "LblStdCoTitle"
+        Me.LblStdCoTitle.Size = New System.Drawing.Size(86, 26)
+        Me.LblStdCoTitle.TabIndex = 303
+        Me.LblStdCoTitle.Text = "基準ガス濃度"
+        Me.LblStdCoTitle.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'UdCoStdGas
         '

@@ -78,7 +78,7 @@ Public Class FrmAdjust
     ''' <summary>
     ''' Works because KeyPreview is set. Enter acts as Tab, and Shift+Enter moves focus backwards.
     ''' </summary>
-    Private Sub FrmCal_Press_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub FrmAdjust_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Enter Then
             '次のコントロールへフォーカスを移す
             Me.ProcessTabKey(Not e.Shift)

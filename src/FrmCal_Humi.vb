@@ -63,7 +63,7 @@ Public Class FrmCal_Humi
 
 #Region "New&Load"
 
-    Private Sub FrmCal_Temp_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub FrmCal_Humi_Load(sender As Object, e As EventArgs) Handles Me.Load
         Call Make_cboLineType_List()
 
         ' This is set before SelectedIndex is assigned below. CboLineType_SelectedIndexChanged
@@ -190,7 +190,7 @@ Public Class FrmCal_Humi
             TxtStdHumi(i).Text = ""
         Next
     End Sub
-    Private Sub FrmCal_Temp_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub FrmCal_Humi_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
                 ' KeyPreview is on, so Enter moves focus like Tab and Shift+Enter moves backward.

@@ -30,7 +30,7 @@ Public Class FrmDispGraph
     '   機能説明: この機能の説明
     '   備考    : なし
     '=====================================================================================*/
-    Private Sub FrmGraph_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmDispGraph_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         FormLoadFlag = False
 
         ' The measurement info button is shown only when the screen is opened from file
@@ -460,7 +460,7 @@ Public Class FrmDispGraph
     '   機能説明: この機能の説明
     '   備考    : なし
     '=====================================================================================*/
-    Private Sub CboDustAxis_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CboCoAxis.SelectedIndexChanged
+    Private Sub CboCoAxis_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CboCoAxis.SelectedIndexChanged
         Chart1.ChartAreas(0).AxisX.LineColor = Color.DimGray
         Graph_YAxis_Change_CoScale()
         ' The chosen index is stored and saved at once, including the change made while loading.

@@ -168,7 +168,7 @@ SkipSub:
         Reg_Save_Setup()
 
         ' Every exit path reaches the label, so the device is always closed.
-        If Comm_DeviceCheck() <> EnumCOMM_RESPONSE.COMM_RES_OK Then GoTo SkipReadCalibrationData
+        If Comm_DeviceCheck() <> EnumCOMM_RESPONSE.COMM_RES_OK Then GoTo SkipSetting
 
         '時刻設定を行う
 
@@ -177,13 +177,13 @@ SkipSub:
                 ' With dates enabled, timer logging needs a start at least 60 seconds after now.
                 If SetData.LoggingStartTime.Subtract(Now).TotalSeconds < 60 Then
                     DispMessage_Error_StartDateTime()
-                    GoTo SkipReadCalibrationData
+                    GoTo SkipSetting
                 End If
             Else
                 'HH:MM:SSのみの時
                 If SetData.LoggingStartTime.TimeOfDay.TotalSeconds < 60 Then
                     DispMessage_Error_StartDateTime()
-                    GoTo SkipReadCalibrationData
+                    GoTo SkipSetting
                 End If
             End If
         End If
@@ -203,7 +203,7 @@ SkipSub:
                 RetryCount += 1
                 If RetryCount >= 3 Then
                     DispMessage_Error_NoResponse()
-                    GoTo SkipReadCalibrationData
+                    GoTo SkipSetting
                 End If
             ElseIf ret = EnumCOMM_RESPONSE.COMM_RES_OK Then
                 ' The status is the second character of the first comma-separated field of the
@@ -216,7 +216,7 @@ SkipSub:
                 End Select
             Else
                 DispMessage_Error_CommIo()
-                GoTo SkipReadCalibrationData
+                GoTo SkipSetting
             End If
 
         Loop Until ret = EnumCOMM_RESPONSE.COMM_RES_OK
@@ -231,7 +231,7 @@ SkipSub:
                 RetryCount += 1
                 If RetryCount >= 3 Then
                     DispMessage_Error_NoResponse()
-                    GoTo SkipReadCalibrationData
+                    GoTo SkipSetting
                 End If
             ElseIf ret = EnumCOMM_RESPONSE.COMM_RES_OK Then
                 devstatus = returndata.Split(","c)(0).Substring(1, 1)
@@ -243,12 +243,12 @@ SkipSub:
                 End Select
             Else
                 DispMessage_Error_CommIo()
-                GoTo SkipReadCalibrationData
+                GoTo SkipSetting
             End If
         Loop Until ret = EnumCOMM_RESPONSE.COMM_RES_OK
 
 
-SkipReadCalibrationData:
+SkipSetting:
 
         Usb_DeviceClose()
 

@@ -104,7 +104,7 @@ Public Class FrmMain
         FrmAbout.ShowDialog()
         FrmAbout.Dispose()
     End Sub
-    Private Sub BtnFilemanage_Click(sender As Object, e As EventArgs) Handles BtnFileManage.Click
+    Private Sub BtnFileManage_Click(sender As Object, e As EventArgs) Handles BtnFileManage.Click
         'ファイル管理 表示
         FrmFilemanage.ShowDialog()
         FrmFilemanage.Dispose()
@@ -762,7 +762,7 @@ COMM_END:
     ''' Selecting a row makes that file current and sizes MeasureData to exactly its record count. A
     ''' count of 0 gives ReDim(-1), an empty array.
     ''' </summary>
-    Private Sub DgvLogData_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DgvLogFile.CellClick
+    Private Sub DgvLogFile_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DgvLogFile.CellClick
         '選択行／列変更時
         If DgvLogFile.CurrentCell IsNot Nothing Then
             'ファイル番号取得
@@ -943,7 +943,7 @@ ERR_OVER:
         Dim st As Integer
 
         '本体に中止コードをUSB送信
-        USB.Send((Chr(21)))
+        Usb.Send((Chr(21)))
 
         'キャンセルフラグをセット
         CommCancelFlag = True
@@ -953,13 +953,13 @@ ERR_OVER:
         'ゴミ掃除
         Do
             RS = ""
-            st = USB.Receive(RS)
+            st = Usb.Receive(RS)
             If st <= 0 Then
                 Exit Do
             End If
         Loop
         PnlProgress.Visible = False
-        USB.DeviceClose()
+        Usb.DeviceClose()
 
     End Sub
     ''' <summary>

@@ -17,7 +17,7 @@ Public Class FrmMakerSetup
 #End Region
 
 #Region "フォームロード処理"
-    Private Sub FrmMaker_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmMakerSetup_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
 

@@ -36,7 +36,7 @@ Partial Class FrmFilemanage
         Me.lblMeasureLocationTitle = New System.Windows.Forms.Label()
         Me.lblEndDateTimeTitle = New System.Windows.Forms.Label()
         Me.lblStartDateTimeTitle = New System.Windows.Forms.Label()
-        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.grpDataFile = New System.Windows.Forms.GroupBox()
         Me.LblExitTitle = New System.Windows.Forms.Label()
         Me.LblPrintTitle = New System.Windows.Forms.Label()
         Me.LblDispGraphTitle = New System.Windows.Forms.Label()
@@ -51,7 +51,7 @@ Partial Class FrmFilemanage
         Me.prtPreView = New System.Windows.Forms.PrintPreviewDialog()
         Me.prtDlg = New System.Windows.Forms.PrintDialog()
         Me.grpFileInfo.SuspendLayout()
-        Me.GroupBox1.SuspendLayout()
+        Me.grpDataFile.SuspendLayout()
         Me.SuspendLayout()
         '
         'lstDataFile
@@ -173,15 +173,15 @@ Partial Class FrmFilemanage
         Me.lblStartDateTimeTitle.TabIndex = 6
         Me.lblStartDateTimeTitle.Text = "記録開始日時"
         '
-        'GroupBox1
+        'grpDataFile
         '
-        Me.GroupBox1.Controls.Add(Me.lstDataFile)
-        Me.GroupBox1.Location = New System.Drawing.Point(12, 12)
-        Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(224, 362)
-        Me.GroupBox1.TabIndex = 9
-        Me.GroupBox1.TabStop = False
-        Me.GroupBox1.Text = "データファイル名"
+        Me.grpDataFile.Controls.Add(Me.lstDataFile)
+        Me.grpDataFile.Location = New System.Drawing.Point(12, 12)
+        Me.grpDataFile.Name = "grpDataFile"
+        Me.grpDataFile.Size = New System.Drawing.Size(224, 362)
+        Me.grpDataFile.TabIndex = 9
+        Me.grpDataFile.TabStop = False
+        Me.grpDataFile.Text = "データファイル名"
         '
         'LblExitTitle
         '
@@ -292,7 +292,7 @@ Partial Class FrmFilemanage
         Me.Controls.Add(Me.BtnPrint)
         Me.Controls.Add(Me.LblExitTitle)
         Me.Controls.Add(Me.BtnReturn)
-        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.grpDataFile)
         Me.Controls.Add(Me.grpFileInfo)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
@@ -304,7 +304,7 @@ Partial Class FrmFilemanage
         Me.Text = "ファイル管理"
         Me.grpFileInfo.ResumeLayout(False)
         Me.grpFileInfo.PerformLayout()
-        Me.GroupBox1.ResumeLayout(False)
+        Me.grpDataFile.ResumeLayout(False)
         Me.ResumeLayout(False)
 
     End Sub
@@ -315,7 +315,7 @@ Partial Class FrmFilemanage
     Friend WithEvents lblMeasureLocationTitle As Label
     Friend WithEvents lblEndDateTimeTitle As Label
     Friend WithEvents lblStartDateTimeTitle As Label
-    Friend WithEvents GroupBox1 As GroupBox
+    Friend WithEvents grpDataFile As GroupBox
     Friend WithEvents LblExitTitle As Label
     Friend WithEvents BtnReturn As Button
     Friend WithEvents BtnDispGraph As Button

@@ -412,7 +412,7 @@ Public Class FrmFilemanage
         End If
         Dim img As Image = toolstrip.Items(0).Image
 
-        Dim newIem As New ToolStripButton With {
+        Dim newItem As New ToolStripButton With {
             .DisplayStyle = ToolStripItemDisplayStyle.Image,
             .Image = img,
             .ImageTransparentColor = Color.Magenta,
@@ -423,8 +423,8 @@ Public Class FrmFilemanage
 
         ' 印刷ボタンを新しいボタンに置き換える
         toolstrip.Items.RemoveAt(0)
-        toolstrip.Items.Insert(0, newIem)
-        AddHandler newIem.Click, AddressOf Print_Start
+        toolstrip.Items.Insert(0, newItem)
+        AddHandler newItem.Click, AddressOf Print_Start
 
     End Sub
 
