@@ -33,7 +33,7 @@ Module Comm
 		End If
 		
 		'デバイスオープン
-		retSts = UsbModule.Usb_DeviceOpen(UsbModule.EnumUSB_OPENTYPE.USB_OPEN_DESCRIPTION, "COMM-01")
+		retSts = UsbModule.Usb_DeviceOpen(UsbModule.EnumUSB_OPENTYPE.USB_OPEN_DESCRIPTION, USB_DEVICE_NAME)
 		If Not retSts = FTD2XX.FT_RESULT_t.FT_OK Then
 			Call modDispMessage.DispMessage_Error_UsbDeviceNone()
 			Comm_DeviceCheck = retSts
@@ -65,7 +65,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_RID = retSts
 	End Function
 	'実測値取得
@@ -82,7 +82,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_RLF = retSts
 	End Function
 	'全実測値取得
@@ -101,7 +101,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 10000)
+		retSts = GetReceiveData(rdt, COMM_LOG_ERASE_TIMEOUT)
 		Comm_ELF = retSts
 	End Function
 	'ログ取得
@@ -118,7 +118,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 3000)
+		retSts = GetReceiveData(rdt, COMM_LOG_DATA_RECEIVE_TIMEOUT)
 		Comm_RLG = retSts
 	End Function
 	'計測装置クロック時間読出
@@ -135,7 +135,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_RCL = retSts
 	End Function
 	'計測装置クロック時間設定
@@ -170,7 +170,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_WST = retSts
 		
 	End Function
@@ -188,7 +188,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_WLG = retSts
 		
 	End Function
@@ -206,7 +206,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_OCT = retSts
 	End Function
 	'温度校正開始
@@ -223,7 +223,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_TCI = retSts
 	End Function
 	'温度測定
@@ -240,7 +240,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_RMT = retSts
 	End Function
 	'温度校正係数読出
@@ -257,7 +257,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_RTC = retSts
 	End Function
 	'温度校正係数書込
@@ -274,7 +274,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_WTC = retSts
 	End Function
 	'湿度校正必要設定
@@ -291,7 +291,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_OCH = retSts
 	End Function
 	'湿度校正開始
@@ -308,7 +308,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_HCI = retSts
 	End Function
 	'湿度測定
@@ -325,7 +325,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_RMH = retSts
 	End Function
 	'湿度校正係数読出
@@ -342,7 +342,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_RHC = retSts
 	End Function
 	'湿度校正係数書込
@@ -359,7 +359,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_WHC = retSts
 	End Function
 	'CO2校正モード設定
@@ -376,7 +376,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_RMC = retSts
 	End Function
 	'測定開始
@@ -393,7 +393,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_WLL = retSts
 	End Function
 	'AC校正実施
@@ -410,7 +410,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_WAS = retSts
 	End Function
 	'工場処理実施
@@ -427,7 +427,7 @@ Module Comm
 		End If
 		
 		'データの受信
-		retSts = GetReceiveData(rdt, 500)
+		retSts = GetReceiveData(rdt, COMM_RECEIVEDATA_TIMEOUT)
 		Comm_WFN = retSts
 	End Function
 	'解析器情報読出要求

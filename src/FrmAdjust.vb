@@ -64,7 +64,7 @@ Public Class FrmAdjust
 
         ' The CO-only and CO2-only adjust buttons are shown only when SystemPassword matches this
         ' fixed value.
-        If SystemPassword = "sst" Then
+        If SystemPassword = CAL_PASSWORD Then
             BtnCoAdjust.Visible = True
             BtnCo2Adjust.Visible = True
         Else
@@ -206,7 +206,7 @@ Public Class FrmAdjust
             str = "CO補正時測定値：" & LblMeasureCo.Text
             Result_Add(str)
             FileSave_Add(str)
-            str = "CO基準ガス濃度：" & SetData.CoStdGas.ToString("0.0")
+            str = "CO基準ガス濃度：" & SetData.CoStdGas.ToString(CO_FORMAT)
             Result_Add(str)
             FileSave_Add(str)
             str = "CO補正値：" & CoAdjustValue.ToString("0.000")
@@ -302,7 +302,7 @@ Public Class FrmAdjust
             str = "CO補正時測定値：" & LblMeasureCo.Text
             Result_Add(str)
             FileSave_Add(str)
-            str = "CO基準ガス濃度：" & SetData.CoStdGas.ToString("0.0")
+            str = "CO基準ガス濃度：" & SetData.CoStdGas.ToString(CO_FORMAT)
             Result_Add(str)
             FileSave_Add(str)
             str = "CO補正値：" & CoAdjustValue.ToString("0.000")
@@ -394,7 +394,7 @@ Public Class FrmAdjust
         Dim FileResultDataSaveResult As Integer
 
         ' The default name carries a 14-digit yyyyMMddHHmmss timestamp.
-        InitFileName = "AdjCoCo2_" & Now.ToString("yyyyMMddHHmmss") & ".csv"
+        InitFileName = "AdjCoCo2_" & Now.ToString("yyyyMMddHHmmss") & DATA_FILE_EXT
 
         FileResultDataSaveResult = FileResult_DataSave(InitFileName)
 
@@ -482,7 +482,7 @@ Public Class FrmAdjust
             Select Case ret
                 Case EnumCOMM_RESPONSE.COMM_RES_TIMEOUT
                     RetryCount += 1
-                    If RetryCount >= 3 Then
+                    If RetryCount >= RETRY_MAX Then
                         Exit Do
                     End If
                 Case EnumCOMM_RESPONSE.COMM_RES_OK
@@ -532,7 +532,7 @@ Public Class FrmAdjust
             Select Case ret
                 Case EnumCOMM_RESPONSE.COMM_RES_TIMEOUT
                     RetryCount += 1
-                    If RetryCount >= 3 Then
+                    If RetryCount >= RETRY_MAX Then
                         Exit Do
                     End If
                 Case EnumCOMM_RESPONSE.COMM_RES_OK
@@ -567,14 +567,11 @@ Public Class FrmAdjust
 
         If ret = EnumCOMM_RESPONSE.COMM_RES_OK Then
             Dim str As String
-            Dim timeout As Integer
 
             str = ""
 
             '受信
-            timeout = 1000
-            ' Waits up to 1000 for the device's reply to the write.
-            ret = GetReceiveData(str, timeout)
+            ret = GetReceiveData(str, COMM_DATASAVE_RESPONSE_TIMEOUT)
 
             ' The reply's second character, read as a digit, becomes the returned response value.
             If ret = EnumCOMM_RESPONSE.COMM_RES_OK Then
@@ -697,7 +694,7 @@ Public Class FrmAdjust
 
         Call Button_Disable()
 
-        BtnStartStop.Text = "■停止"
+        BtnStartStop.Text = STR_STOP_BTN
 
         If Comm_DeviceCheck() <> EnumCOMM_RESPONSE.COMM_RES_OK Then
             RetBool = False
@@ -736,7 +733,7 @@ Public Class FrmAdjust
                     If ret <> EnumCOMM_RESPONSE.COMM_RES_OK Then
                         If ret = EnumCOMM_RESPONSE.COMM_RES_TIMEOUT Then
                             RetryCount += 1
-                            If RetryCount >= 3 Then
+                            If RetryCount >= RETRY_MAX Then
                                 Exit Do
                             End If
                         Else
@@ -746,7 +743,7 @@ Public Class FrmAdjust
                     Else
                         ' The labels show only the latest successful reading, and the adjust
                         ' handlers read these labels.
-                        LblMeasureCo.Text = co.ToString("0.0")
+                        LblMeasureCo.Text = co.ToString(CO_FORMAT)
                         LblMeasureCo2.Text = co2.ToString
                     End If
                 Loop While ret <> EnumCOMM_RESPONSE.COMM_RES_OK
@@ -779,7 +776,7 @@ Public Class FrmAdjust
 
         Call Button_Enable()
 
-        BtnStartStop.Text = "＞開始"
+        BtnStartStop.Text = STR_START_BTN
 
         Call Usb_DeviceClose()
 
@@ -797,19 +794,19 @@ Public Class FrmAdjust
     Private Sub MyDispMessage(ByVal MsgId As EnumMSGID)
         Select Case MsgId
             Case EnumMSGID.MSGID_BLANK
-                LblMessage.Text = ""
+                LblMessage.Text = MSG_BLANK
             Case EnumMSGID.MSGID_NO_SAMPLE
-                LblMessage.Text = "未サンプリング"
+                LblMessage.Text = MSG_NO_SAMPLE
             Case EnumMSGID.MSGID_EXEC_SAMPLE
-                LblMessage.Text = "サンプリング中"
+                LblMessage.Text = MSG_EXEC_SAMPLE
             Case EnumMSGID.MSGID_FINISH_SAMPLE
-                LblMessage.Text = "サンプリング終了"
+                LblMessage.Text = MSG_FINISH_SAMPLE
             Case EnumMSGID.MSGID_FINISH_CAL_CO2
-                LblMessage.Text = "CO2基準ガス濃度設定完了"
+                LblMessage.Text = MSG_FINISH_CAL_CO2
             Case EnumMSGID.MSGID_ERROR_COMM
-                LblMessage.Text = "通信エラー"
+                LblMessage.Text = MSG_ERROR_COMM
             Case EnumMSGID.MSGID_ERROR_CAL_CO2
-                LblMessage.Text = "CO2基準ガス濃度設定エラー"
+                LblMessage.Text = MSG_ERROR_CAL_CO2
             Case EnumMSGID.MSGID_NO_FINISH_POINT
             Case EnumMSGID.MSGID_STOP_SAMPLE
             Case EnumMSGID.MSGID_FINISH_CAL_COEFS

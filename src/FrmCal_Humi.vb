@@ -18,7 +18,7 @@ Public Class FrmCal_Humi
     ''' <summary>
     ''' Indexed by point number, 1 to 6.
     ''' </summary>
-    Private mySampleFinishFlag(6) As Boolean
+    Private mySampleFinishFlag(MAX_POINT_HUMI) As Boolean
     Private TotalSampleFinishFlag As Boolean
     Private myMeasureCount As Integer
     Private myMeasureCount_Limit As Integer
@@ -32,8 +32,8 @@ Public Class FrmCal_Humi
     Private myCoefsResetMaskFlag As Boolean
     Private splitdt() As String
 
-    Private Humi_Std(6) As Single
-    Private Humi_Ave(6) As Single
+    Private Humi_Std(MAX_POINT_HUMI) As Single
+    Private Humi_Ave(MAX_POINT_HUMI) As Single
     ''' <summary>
     ''' Indexes 1 to 5 hold one segment between each pair of adjacent points, and index 0 is unused.
     ''' </summary>
@@ -96,16 +96,16 @@ Public Class FrmCal_Humi
         Dim i As Integer
 
         'ラベル-QW
-        ReDim LblPointNo(6)
+        ReDim LblPointNo(MAX_POINT_HUMI)
 
         'テキストボックス-取得基準値
-        ReDim TxtStdHumi(6)
+        ReDim TxtStdHumi(MAX_POINT_HUMI)
 
         'テキストボックス-取得值
-        ReDim TxtHumi(6)
+        ReDim TxtHumi(MAX_POINT_HUMI)
 
         '開始/停止ボタン
-        ReDim BtnStartStop(6)
+        ReDim BtnStartStop(MAX_POINT_HUMI)
 
         currentLocation = 0
         padding = 19
@@ -113,7 +113,7 @@ Public Class FrmCal_Humi
         With PnlSample
             ' The arrays are sized 7 and filled from 1 to match the point numbers, leaving slot 0
             ' empty. TabIndex puts all reference boxes before the measured boxes.
-            For i = 1 To 6
+            For i = 1 To MAX_POINT_HUMI
                 LblPointNo(i) = New Label With {
                     .Name = "lblPointNo_" + i.ToString(),
                     .Location = New Point(0, currentLocation + padding * (i - 1)),
@@ -141,7 +141,7 @@ Public Class FrmCal_Humi
                     .Location = New Point(119, currentLocation + padding * (i - 1)),
                     .Size = ctrlDim,
                     .BorderStyle = BorderStyle.Fixed3D,
-                    .TabIndex = i + 6,
+                    .TabIndex = i + MAX_POINT_HUMI,
                     .MaxLength = 10,
                     .Text = "",
                     .TextAlign = HorizontalAlignment.Right
@@ -153,7 +153,7 @@ Public Class FrmCal_Humi
                     .Name = "BtnStartStop_" + i.ToString(),
                     .Location = New Point(200, currentLocation + padding * (i - 1)),
                     .Size = btnStartStopDim,
-                    .Text = "＞開始",
+                    .Text = STR_START_BTN,
                     .TextAlign = ContentAlignment.MiddleCenter
                 }
                 AddHandler BtnStartStop(i).Click, AddressOf BtnStartStop_Click
@@ -165,7 +165,7 @@ Public Class FrmCal_Humi
         End With
         Me.ResumeLayout()
 
-        For i = 1 To 6
+        For i = 1 To MAX_POINT_HUMI
             TxtHumi(i).Text = ""
             TxtHumi(i).ReadOnly = True
         Next
@@ -184,9 +184,9 @@ Public Class FrmCal_Humi
         tmpcnt = linetype + 2
 
         For i = 1 To tmpcnt
-            TxtStdHumi(i).Text = SetData.StdHumi(i).ToString("0.0")
+            TxtStdHumi(i).Text = SetData.StdHumi(i).ToString(HUMI_FORMAT)
         Next
-        For i = tmpcnt + 1 To 6
+        For i = tmpcnt + 1 To MAX_POINT_HUMI
             TxtStdHumi(i).Text = ""
         Next
     End Sub
@@ -235,7 +235,7 @@ Public Class FrmCal_Humi
 
         ' The box is reformatted to one decimal from Humi_Std, so an emptied box shows the last
         ' stored value.
-        TxtStdHumi(Index).Text = Humi_Std(Index).ToString("0.0")
+        TxtStdHumi(Index).Text = Humi_Std(Index).ToString(HUMI_FORMAT)
     End Sub
     Private Sub TxtHumi_Validating(sender As Object, e As CancelEventArgs)
         Dim tmpCtrl As TextBox
@@ -267,7 +267,7 @@ Public Class FrmCal_Humi
         splitdt = tmpCtrl.Name.Split("_")
         Index = CType(splitdt(1), Integer)
 
-        TxtHumi(Index).Text = Humi_Ave(Index).ToString("0.0")
+        TxtHumi(Index).Text = Humi_Ave(Index).ToString(HUMI_FORMAT)
     End Sub
 
 
@@ -292,7 +292,7 @@ Public Class FrmCal_Humi
             TxtHumi(i).ReadOnly = False
             TxtHumi(i).TabStop = True
         Next
-        For i = tmpcnt + 1 To 6
+        For i = tmpcnt + 1 To MAX_POINT_HUMI
             TxtHumi(i).ReadOnly = True
             TxtHumi(i).TabStop = False
         Next
@@ -325,7 +325,7 @@ Public Class FrmCal_Humi
 
             ' Rows above the active count lose their finished flag and value, so
             ' Check_TotalSampleFinish and the calculation see only active rows.
-            For i = tmpcnt + 1 To 6
+            For i = tmpcnt + 1 To MAX_POINT_HUMI
                 LblPointNo(i).BackColor = SystemColors.Control
                 LblPointNo(i).Enabled = False
                 TxtStdHumi(i).Enabled = False
@@ -451,7 +451,7 @@ Public Class FrmCal_Humi
         If DispMessage_Query_NewSampling() <> MsgBoxResult.Yes Then Exit Sub
 
         Call Clear_SampleFinishFlag()
-        For i = 1 To 6
+        For i = 1 To MAX_POINT_HUMI
             LblPointNo(i).BackColor = SystemColors.Control
             TxtHumi(i).Text = ""
         Next
@@ -521,8 +521,8 @@ Public Class FrmCal_Humi
 
 
         For i = 1 To pointNum
-            tmpstr = Humi_Std(i).ToString("0.0")
-            tmpstr += "," + Humi_Ave(i).ToString("0.0")
+            tmpstr = Humi_Std(i).ToString(HUMI_FORMAT)
+            tmpstr += "," + Humi_Ave(i).ToString(HUMI_FORMAT)
 
             Call FileSave_Add(tmpstr)
         Next
@@ -569,7 +569,7 @@ Public Class FrmCal_Humi
             Call CalResult_Add(tmpstr)
             Call FileSave_Add(tmpstr)
 
-            tmpstr = "T" + i.ToString + "," + HumiCoefs(i).Humi.ToString("0.0") + "%rh"
+            tmpstr = "T" + i.ToString + "," + HumiCoefs(i).Humi.ToString(HUMI_FORMAT) + "%rh"
             Call CalResult_Add(tmpstr)
             Call FileSave_Add(tmpstr)
 
@@ -588,7 +588,7 @@ Public Class FrmCal_Humi
         Dim InitFileName As String
         Dim result As Integer
 
-        InitFileName = "Humi_" + Now.ToString("yyyyMMddHHmmss") + ".csv"
+        InitFileName = "Humi_" + Now.ToString("yyyyMMddHHmmss") + DATA_FILE_EXT
 
         result = FileResult_DataSave(InitFileName)
         Select Case result
@@ -704,7 +704,7 @@ Public Class FrmCal_Humi
 
                 Case EnumCOMM_RESPONSE.COMM_RES_TIMEOUT
                     RetryCount += 1S
-                    If RetryCount >= 3S Then Exit Do
+                    If RetryCount >= RETRY_MAX Then Exit Do
 
                 Case Else
                     retVal = 0
@@ -773,7 +773,7 @@ FuncEnd:
     Private Sub StartButton_AllDisable(index As Integer)
         Dim i As Integer
 
-        For i = 1 To 6
+        For i = 1 To MAX_POINT_HUMI
             If i <> index Then
                 BtnStartStop(i).Enabled = False
             End If
@@ -787,7 +787,7 @@ FuncEnd:
         For i = 1 To tmpcnt
             BtnStartStop(i).Enabled = True
         Next
-        For i = tmpcnt + 1 To 6
+        For i = tmpcnt + 1 To MAX_POINT_HUMI
             BtnStartStop(i).Enabled = False
         Next
     End Sub
@@ -810,7 +810,7 @@ FuncEnd:
     Private Sub Clear_SampleFinishFlag()
         Dim i As Integer
 
-        For i = 1 To 6
+        For i = 1 To MAX_POINT_HUMI
             mySampleFinishFlag(i) = False
         Next
     End Sub
@@ -938,7 +938,7 @@ FuncEnd:
         ' Other controls stay disabled while the loop below pumps messages.
         Call Button_Disable()
 
-        BtnStartStop(Index).Text = "■停止"
+        BtnStartStop(Index).Text = STR_STOP_BTN
         TxtStdHumi(Index).Focus()
 
         If Comm_DeviceCheck() <> EnumCOMM_RESPONSE.COMM_RES_OK Then
@@ -983,7 +983,7 @@ FuncEnd:
                 If commStatus = EnumCOMM_RESPONSE.COMM_RES_TIMEOUT Then
                     RetryCount += 1S
 
-                    If RetryCount >= 3S Then Exit Do
+                    If RetryCount >= RETRY_MAX Then Exit Do
                 ElseIf commStatus <> EnumCOMM_RESPONSE.COMM_RES_OK Then
                     mySampleStatus = EnumSampleStatus.mcSAMPLE_ERROR_STOP
 
@@ -992,7 +992,7 @@ FuncEnd:
                     myMeasureCount += 1
                     myHumi(myMeasureCount) = tmpHumi
 
-                    TxtHumi(Index).Text = myHumi(myMeasureCount).ToString("0.0")
+                    TxtHumi(Index).Text = myHumi(myMeasureCount).ToString(HUMI_FORMAT)
                 End If
             Loop While commStatus <> EnumCOMM_RESPONSE.COMM_RES_OK
 
@@ -1035,7 +1035,7 @@ FuncEnd:
                     porcTotal += myHumi(i)
                 Next
                 Humi_Ave(Index) = porcTotal / myMeasureCount
-                TxtHumi(Index).Text = Humi_Ave(Index).ToString("0.0")
+                TxtHumi(Index).Text = Humi_Ave(Index).ToString(HUMI_FORMAT)
                 mySampleStatus = EnumSampleStatus.mcSAMPLE_FINISH
                 Call MyDispMessage(EnumMSGID.MSGID_FINISH_SAMPLE)
 
@@ -1047,7 +1047,7 @@ FuncEnd:
         Call StartButton_Enable()
         Call Button_Enable()
 
-        BtnStartStop(Index).Text = "＞開始"
+        BtnStartStop(Index).Text = STR_START_BTN
 
         Call Usb_DeviceClose()
 
@@ -1063,39 +1063,39 @@ FuncEnd:
     Private Sub MyDispMessage(MsgId As EnumMSGID)
         Select Case MsgId
             Case EnumMSGID.MSGID_BLANK
-                LblMessage.Text = ""
-                LblSampleMessage.Text = ""
+                LblMessage.Text = MSG_BLANK
+                LblSampleMessage.Text = MSG_BLANK
 
             Case EnumMSGID.MSGID_NO_SAMPLE
-                LblMessage.Text = "未サンプリング"
-                LblSampleMessage.Text = "未サンプリング"
+                LblMessage.Text = MSG_NO_SAMPLE
+                LblSampleMessage.Text = MSG_NO_SAMPLE
 
             Case EnumMSGID.MSGID_NO_FINISH_POINT
-                LblMessage.Text = "未測定のポイントあり"
-                LblSampleMessage.Text = "未測定のポイントあり"
+                LblMessage.Text = MSG_NO_FINISH_POINT
+                LblSampleMessage.Text = MSG_NO_FINISH_POINT
 
             Case EnumMSGID.MSGID_EXEC_SAMPLE
-                LblMessage.Text = "サンプリング中"
-                LblSampleMessage.Text = "サンプリング中"
+                LblMessage.Text = MSG_EXEC_SAMPLE
+                LblSampleMessage.Text = MSG_EXEC_SAMPLE
 
             Case EnumMSGID.MSGID_FINISH_SAMPLE
-                LblMessage.Text = "サンプリング終了"
-                LblSampleMessage.Text = "サンプリング終了"
+                LblMessage.Text = MSG_FINISH_SAMPLE
+                LblSampleMessage.Text = MSG_FINISH_SAMPLE
 
             Case EnumMSGID.MSGID_FINISH_CAL_COEFS
-                LblMessage.Text = "係数計算完了"
+                LblMessage.Text = MSG_FINISH_CAL_COEFS
                 LblSampleMessage.Text = ""
 
             Case EnumMSGID.MSGID_FINISH_HUMI_COEFS
-                LblMessage.Text = "湿度補正係数設定完了"
+                LblMessage.Text = MSG_FINISH_HUMI_COEFS
                 LblSampleMessage.Text = ""
 
             Case EnumMSGID.MSGID_ERROR_COMM
-                LblMessage.Text = "通信エラー"
-                LblSampleMessage.Text = "通信エラー"
+                LblMessage.Text = MSG_ERROR_COMM
+                LblSampleMessage.Text = MSG_ERROR_COMM
 
             Case EnumMSGID.MSGID_ERROR_HUMI_COEFS
-                LblMessage.Text = "湿度補正係数設定エラー"
+                LblMessage.Text = MSG_ERROR_HUMI_COEFS
                 LblSampleMessage.Text = ""
 
             Case Else

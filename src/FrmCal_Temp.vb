@@ -29,7 +29,7 @@ Public Class FrmCal_Temp
     Private mySampleTimeoutFlag As Boolean
     Private mySampleStatus As EnumSampleStatus
 
-    Private mySampleFinishFlag(6) As Boolean
+    Private mySampleFinishFlag(MAX_POINT_TEMP) As Boolean
     Private TotalSampleFinishFlag As Boolean
 
     Private myMeasureCount As Integer
@@ -43,8 +43,8 @@ Public Class FrmCal_Temp
 
     Private splitdt() As String
 
-    Private Temp_Std(6) As Single
-    Private Temp_Ave(6) As Single
+    Private Temp_Std(MAX_POINT_TEMP) As Single
+    Private Temp_Ave(MAX_POINT_TEMP) As Single
     Dim TempCoefs(5) As TempCoefs_t
 
     Private FileSaveData As String
@@ -97,17 +97,17 @@ Public Class FrmCal_Temp
         Call MakeOperator()
 
         ' 配列の初期化 (Index は 1～)
-        ReDim LblPointNo(6)
-        ReDim TxtStdTemp(6)
-        ReDim TxtTemp(6)
-        ReDim BtnStartStop(6)
+        ReDim LblPointNo(MAX_POINT_TEMP)
+        ReDim TxtStdTemp(MAX_POINT_TEMP)
+        ReDim TxtTemp(MAX_POINT_TEMP)
+        ReDim BtnStartStop(MAX_POINT_TEMP)
 
         uplimit = 0
         ylimit = 19
         ' PnlSample にコントロールを追加する前に一時停止を行うとパフォーマンスが向上します
         Me.SuspendLayout()
 
-        For ii = 1 To 6
+        For ii = 1 To MAX_POINT_TEMP
             ' ポイントNo.ラベルの作成と設定
             LblPointNo(ii) = New Label()
             LblPointNo(ii).Name = "lblPointNo_" & CStr(ii)
@@ -141,7 +141,7 @@ Public Class FrmCal_Temp
             TxtTemp(ii).Location = New Point(47 + 72, uplimit + ylimit * (ii - 1))
             TxtTemp(ii).Size = lbl_std_temp_size
             TxtTemp(ii).BorderStyle = BorderStyle.Fixed3D
-            TxtTemp(ii).TabIndex = CInt(ii + 6)
+            TxtTemp(ii).TabIndex = ii + MAX_POINT_TEMP
             TxtTemp(ii).MaxLength = 10
             TxtTemp(ii).Text = ""
             TxtTemp(ii).TextAlign = HorizontalAlignment.Right
@@ -156,7 +156,7 @@ Public Class FrmCal_Temp
             BtnStartStop(ii).Name = "BtnStartStop_" & CStr(ii)
             BtnStartStop(ii).Location = New Point(200, uplimit + ylimit * (ii - 1))
             BtnStartStop(ii).Size = btn_startstop_size
-            BtnStartStop(ii).Text = "＞開始"
+            BtnStartStop(ii).Text = STR_START_BTN
             BtnStartStop(ii).TextAlign = ContentAlignment.MiddleCenter
 
             ' ハンドラを追加
@@ -172,7 +172,7 @@ Public Class FrmCal_Temp
 
         ' Temperature boxes stay read-only until the temperature column title is clicked
         ' (LblMeasureTempTitle_Click).
-        For ii = 1 To 6
+        For ii = 1 To MAX_POINT_TEMP
             TxtTemp(ii).Text = ""
             TxtTemp(ii).ReadOnly = True
         Next ii
@@ -190,10 +190,10 @@ Public Class FrmCal_Temp
         ' are blanked.
         ii = CboLineType.SelectedIndex + 2
         For jj = 1 To ii
-            TxtStdTemp(jj).Text = SetData.StdTemp(jj).ToString("0.0")
+            TxtStdTemp(jj).Text = SetData.StdTemp(jj).ToString(TEMP_FORMAT)
         Next
 
-        For jj = ii + 1 To 6
+        For jj = ii + 1 To MAX_POINT_TEMP
             TxtStdTemp(jj).Text = ""
         Next
 
@@ -247,7 +247,7 @@ Public Class FrmCal_Temp
         Dim pointIndex As Integer = CInt(splitdt(1))
 
         ' Validating でセットされたか、検証をパスした値を Text プロパティに設定(整形)
-        TxtStdTemp(pointIndex).Text = Temp_Std(pointIndex).ToString("0.0")
+        TxtStdTemp(pointIndex).Text = Temp_Std(pointIndex).ToString(TEMP_FORMAT)
     End Sub
 
 
@@ -285,7 +285,7 @@ Public Class FrmCal_Temp
         Dim pointIndex As Integer = CInt(splitdt(1))
 
         ' Validating でセットされた値を Text プロパティに設定
-        TxtTemp(pointIndex).Text = Temp_Ave(pointIndex).ToString("0.0")
+        TxtTemp(pointIndex).Text = Temp_Ave(pointIndex).ToString(TEMP_FORMAT)
     End Sub
 
 
@@ -304,7 +304,7 @@ Public Class FrmCal_Temp
             TxtTemp(ii).TabStop = True    ' Tabキーのフォーカス移動可能
         Next
 
-        For ii = jj + 1 To 6
+        For ii = jj + 1 To MAX_POINT_TEMP
             TxtTemp(ii).ReadOnly = True
             TxtTemp(ii).TabStop = False     ' Tabキーのフォーカス移動不可
         Next
@@ -343,7 +343,7 @@ Public Class FrmCal_Temp
                 BtnStartStop(ii).Enabled = True
             Next ii
 
-            For ii = jj + 1 To 6
+            For ii = jj + 1 To MAX_POINT_TEMP
                 LblPointNo(ii).BackColor = System.Drawing.SystemColors.Control
                 LblPointNo(ii).Enabled = False
                 TxtStdTemp(ii).Enabled = False
@@ -472,7 +472,7 @@ Public Class FrmCal_Temp
             ' Clearing the mask flags makes the coefficient reset question appear again on the
             ' next start. Reference values are kept.
             Call Clear_SampleFinishFlag()
-            For ii = 1 To 6
+            For ii = 1 To MAX_POINT_TEMP
                 LblPointNo(ii).BackColor = System.Drawing.SystemColors.Control
                 TxtTemp(ii).Text = ""
             Next ii
@@ -569,8 +569,8 @@ Public Class FrmCal_Temp
         '標準データ
         For ii = 1 To calobj
 
-            buf = Temp_Std(ii).ToString("0.0")
-            buf = buf & "," & Temp_Ave(ii).ToString("0.0")
+            buf = Temp_Std(ii).ToString(TEMP_FORMAT)
+            buf = buf & "," & Temp_Ave(ii).ToString(TEMP_FORMAT)
             Call FileSave_Add(buf)
 
         Next
@@ -626,7 +626,7 @@ Public Class FrmCal_Temp
             Call CalResult_Add(buf)
             Call FileSave_Add(buf)
 
-            buf = "T" & ii.ToString & "," & TempCoefs(ii).Temp.ToString("0.0") & "℃"
+            buf = "T" & ii.ToString & "," & TempCoefs(ii).Temp.ToString(TEMP_FORMAT) & "℃"
             Call CalResult_Add(buf)
             Call FileSave_Add(buf)
 
@@ -649,7 +649,7 @@ Public Class FrmCal_Temp
         Dim fn As String
 
         ' The default name is "Temp_" followed by the current time to the second.
-        fn = "Temp_" & Now.ToString("yyyyMMddHHmmss") & ".csv"
+        fn = "Temp_" & Now.ToString("yyyyMMddHHmmss") & DATA_FILE_EXT
 
         Select Case FileResult_DataSave(fn)
 
@@ -711,7 +711,7 @@ Public Class FrmCal_Temp
             ' myCalTempFlag is still set only when Temp_CoefsReset's Comm_OCT(1) has not been
             ' followed by Set_TempCoefs' Comm_OCT(0).
             If myCalTempFlag Then
-                If Comm_DeviceCheck() <> 0 Then
+                If Comm_DeviceCheck() <> EnumCOMM_RESPONSE.COMM_RES_OK Then
 
                     myCalTempFlag = False
 
@@ -776,7 +776,7 @@ Public Class FrmCal_Temp
         Dim ret As Integer
 
 
-        If Comm_DeviceCheck() <> 0 Then
+        If Comm_DeviceCheck() <> EnumCOMM_RESPONSE.COMM_RES_OK Then
             ret = 0
         Else
 
@@ -800,7 +800,7 @@ Public Class FrmCal_Temp
                     End Select
                 Else
                     RetryCount += 1
-                    If RetryCount >= 3 Then
+                    If RetryCount >= RETRY_MAX Then
                         Exit Do
                     End If
                 End If
@@ -881,7 +881,7 @@ Public Class FrmCal_Temp
     Private Sub StartButton_AllDisable(index As Integer)
         Dim ii As Integer
 
-        For ii = 1 To 6
+        For ii = 1 To MAX_POINT_TEMP
             If ii <> index Then
                 ' Only the point being sampled keeps its button, which now acts as Stop.
                 BtnStartStop(ii).Enabled = False
@@ -905,7 +905,7 @@ Public Class FrmCal_Temp
 
         Next
 
-        For ii = jj + 1 To 6
+        For ii = jj + 1 To MAX_POINT_TEMP
 
             BtnStartStop(ii).Enabled = False
 
@@ -944,7 +944,7 @@ Public Class FrmCal_Temp
     Private Sub Clear_SampleFinishFlag()
         Dim ii As Integer
 
-        For ii = 1 To 6
+        For ii = 1 To MAX_POINT_TEMP
             mySampleFinishFlag(ii) = False
         Next
     End Sub
@@ -1006,10 +1006,10 @@ Public Class FrmCal_Temp
         ' The operator is asked a second time here, including when this is reached from the Yes
         ' answer in BtnStartStop_Click.
         If DispMessage_Query_TempCoefsReset() = MsgBoxResult.Yes Then
-            If Comm_DeviceCheck() = 0 Then
+            If Comm_DeviceCheck() = EnumCOMM_RESPONSE.COMM_RES_OK Then
                 buf = ""
                 rtn = Comm_OCT(1, buf)
-                If rtn <> 0 Then
+                If rtn <> EnumCOMM_RESPONSE.COMM_RES_OK Then
                     DispMessage_Error_CommTimeout()
                 Else
                     ' The flag is set as soon as Comm_OCT(1) succeeds and stays set even if
@@ -1017,7 +1017,7 @@ Public Class FrmCal_Temp
                     myCalTempFlag = True
                     buf = ""
                     rtn = Comm_TCI(buf)
-                    If rtn <> 0 Then
+                    If rtn <> EnumCOMM_RESPONSE.COMM_RES_OK Then
                         DispMessage_Error_CommTimeout()
                     Else
                         DispMessage_Finish_TempCoefsReset()
@@ -1099,12 +1099,12 @@ Public Class FrmCal_Temp
         ' ボタン不能
         Call Button_Disable()
 
-        BtnStartStop(Index).Text = "■停止"
+        BtnStartStop(Index).Text = STR_STOP_BTN
 
         TxtStdTemp(Index).Focus()
 
         ' When the device check fails, nothing is sampled and the status stays NONE.
-        If Comm_DeviceCheck() <> 0 Then
+        If Comm_DeviceCheck() <> EnumCOMM_RESPONSE.COMM_RES_OK Then
             MyDispMessage(EnumMSGID.MSGID_ERROR_COMM)
             retcode = False
 
@@ -1150,11 +1150,11 @@ Public Class FrmCal_Temp
                         myMeasureCount += 1
                         myTemp(myMeasureCount) = myTemp_buf
                         ' 表示用
-                        TxtTemp(Index).Text = myTemp(myMeasureCount).ToString("0.0")
+                        TxtTemp(Index).Text = myTemp(myMeasureCount).ToString(TEMP_FORMAT)
                     Else
                         RetryCount += 1
 
-                        If RetryCount >= 3 Then
+                        If RetryCount >= RETRY_MAX Then
                             Exit Do
                         End If
                     End If
@@ -1213,7 +1213,7 @@ Public Class FrmCal_Temp
 
                     ' 保存はしない
 
-                    TxtTemp(Index).Text = Temp_Ave(Index).ToString("0.0")
+                    TxtTemp(Index).Text = Temp_Ave(Index).ToString(TEMP_FORMAT)
 
                     mySampleStatus = EnumSampleStatus.mcSAMPLE_FINISH
 
@@ -1227,7 +1227,7 @@ Public Class FrmCal_Temp
         Call StartButton_Enable()
         Call Button_Enable()
 
-        BtnStartStop(Index).Text = "＞開始"
+        BtnStartStop(Index).Text = STR_START_BTN
 
         Call Usb_DeviceClose()
 
@@ -1246,34 +1246,34 @@ Public Class FrmCal_Temp
 
         Select Case MsgId
             Case EnumMSGID.MSGID_BLANK
-                LblMessage.Text = ""
-                LblSampleMessage.Text = ""
+                LblMessage.Text = MSG_BLANK
+                LblSampleMessage.Text = MSG_BLANK
             Case EnumMSGID.MSGID_NO_SAMPLE
-                LblMessage.Text = "未サンプリング"
-                LblSampleMessage.Text = "未サンプリング"
+                LblMessage.Text = MSG_NO_SAMPLE
+                LblSampleMessage.Text = MSG_NO_SAMPLE
             Case EnumMSGID.MSGID_NO_FINISH_POINT
-                LblMessage.Text = "未測定のポイントあり"
-                LblSampleMessage.Text = "未測定のポイントあり"
+                LblMessage.Text = MSG_NO_FINISH_POINT
+                LblSampleMessage.Text = MSG_NO_FINISH_POINT
 
             Case EnumMSGID.MSGID_EXEC_SAMPLE
-                LblMessage.Text = "サンプリング中"
-                LblSampleMessage.Text = "サンプリング中"
+                LblMessage.Text = MSG_EXEC_SAMPLE
+                LblSampleMessage.Text = MSG_EXEC_SAMPLE
             Case EnumMSGID.MSGID_FINISH_SAMPLE
-                LblMessage.Text = "サンプリング終了"
-                LblSampleMessage.Text = "サンプリング終了"
+                LblMessage.Text = MSG_FINISH_SAMPLE
+                LblSampleMessage.Text = MSG_FINISH_SAMPLE
 
             Case EnumMSGID.MSGID_FINISH_CAL_COEFS
-                LblMessage.Text = "係数計算完了"
+                LblMessage.Text = MSG_FINISH_CAL_COEFS
                 LblSampleMessage.Text = ""
             Case EnumMSGID.MSGID_FINISH_TEMP_COEFS
-                LblMessage.Text = "温度補正係数設定完了"
+                LblMessage.Text = MSG_FINISH_TEMP_COEFS
                 LblSampleMessage.Text = ""
 
             Case EnumMSGID.MSGID_ERROR_COMM
-                LblMessage.Text = "通信エラー"
-                LblSampleMessage.Text = "通信エラー"
+                LblMessage.Text = MSG_ERROR_COMM
+                LblSampleMessage.Text = MSG_ERROR_COMM
             Case EnumMSGID.MSGID_ERROR_TEMP_COEFS
-                LblMessage.Text = "温度補正係数設定エラー"
+                LblMessage.Text = MSG_ERROR_TEMP_COEFS
                 LblSampleMessage.Text = ""
         End Select
 

@@ -29,8 +29,8 @@ Public Class FrmDataInfo
         With LogFileInfo
             ' ファイル情報
             lblFileName.Text = .FileName
-            lblStartDateTime.Text = .LogFileData.StartDateTime.ToString("yyyy年MM月dd日 HH時mm分ss秒")
-            lblEndDateTime.Text = .LogFileData.EndDateTime.ToString("yyyy年MM月dd日 HH時mm分ss秒")
+            lblStartDateTime.Text = .LogFileData.StartDateTime.ToString(LOGFILE_DATETIME_FORMAT)
+            lblEndDateTime.Text = .LogFileData.EndDateTime.ToString(LOGFILE_DATETIME_FORMAT)
             lblMeasureLocation.Text = .MeasureLocation
             lblPerson.Text = .Person
 
@@ -104,8 +104,8 @@ Public Class FrmDataInfo
                 ' 数値かどうか、また、範囲内かどうか
                 If IsNumeric(dataCell.EditedFormattedValue) Then
 
-                    If CSng(dataCell.EditedFormattedValue) < 0 Or
-                       CSng(dataCell.EditedFormattedValue) > 99.9F Then
+                    If CSng(dataCell.EditedFormattedValue) < EDIT_VALUE_CO_MIN Or
+                       CSng(dataCell.EditedFormattedValue) > EDIT_VALUE_CO_MAX Then
 
                         DispMessage_Error_Co_DataValue()
                         e.Cancel = True
@@ -123,8 +123,8 @@ Public Class FrmDataInfo
                 ' 数値かどうか、また、範囲内かどうか
                 If IsNumeric(dataCell.EditedFormattedValue) Then
 
-                    If CSng(dataCell.EditedFormattedValue) < 0 Or
-                       CSng(dataCell.EditedFormattedValue) > 10000 Then
+                    If CSng(dataCell.EditedFormattedValue) < EDIT_VALUE_CO2_MIN Or
+                       CSng(dataCell.EditedFormattedValue) > EDIT_VALUE_CO2_MAX Then
 
                         Call DispMessage_Error_Co2_DataValue()
                         e.Cancel = True

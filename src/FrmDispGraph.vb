@@ -47,9 +47,9 @@ Public Class FrmDispGraph
         End Select
 
         lblFileName.Text = LogFileInfo.FileName
-        lblStartDateTime.Text = LogFileInfo.LogFileData.StartDateTime.ToString("yyyy年MM月dd日 HH時mm分ss秒")
-        lblEndDateTime.Text = LogFileInfo.LogFileData.EndDateTime.ToString("yyyy年MM月dd日 HH時mm分ss秒")
-        lblLogInterval.Text = LogFileInfo.LogFileData.LogInterval.ToString("#0") & "秒"
+        lblStartDateTime.Text = LogFileInfo.LogFileData.StartDateTime.ToString(LOGFILE_DATETIME_FORMAT)
+        lblEndDateTime.Text = LogFileInfo.LogFileData.EndDateTime.ToString(LOGFILE_DATETIME_FORMAT)
+        lblLogInterval.Text = LogFileInfo.LogFileData.LogInterval.ToString(LOG_INTERVAL_FORMAT) & "秒"
 
         ' Init_Graph binds to Graph_DataSet, so GetData has to run first.
         Graph_DataSet = GetData()   'データ整形
@@ -269,7 +269,7 @@ Public Class FrmDispGraph
                 .LabelStyle.IntervalOffsetType = DataVisualization.Charting.DateTimeIntervalType.Auto   'ラベルフォーマット  
                 ' An explicit format keeps the culture's date format out of the labels and shows
                 ' the day plus the time to the second.
-                .LabelStyle.Format = "dd日HH:mm:ss"
+                .LabelStyle.Format = GRAPH_DATETIME_FORMAT
 
             End With
 
@@ -939,15 +939,15 @@ Public Class FrmDispGraph
         '―――――――――――――――――――――――
         'ヘッダを描画
         '項目が改行可能な項目であればここで親項目の幅を再設定
-        commentWidth = e.Graphics.MeasureString("備考　　　　　　：１２３４５６７８９０１２３４５６７８９０１２３", font).Width
+        commentWidth = e.Graphics.MeasureString(PRINT_TITLE_COMMENT & "１２３４５６７８９０１２３４５６７８９０１２３", font).Width
         'Line Height
         Line_Height = font.GetHeight(e.Graphics)
 
-        str = "測定場所　　　　：" & LogFileInfo.MeasureLocation
+        str = PRINT_TITLE_MEASURE_LOCATION & LogFileInfo.MeasureLocation
         e.Graphics.DrawString(str, font, Brushes.Black, x, y)
         y = CInt(y + Line_Height) '改行する
 
-        str = "記録者　　　　　：" & LogFileInfo.Person
+        str = PRINT_TITLE_PERSON & LogFileInfo.Person
         e.Graphics.DrawString(str, font, Brushes.Black, x, y)
 
         ' A missing comment becomes an empty array on LogFileInfo itself, and one empty 備考 line is
@@ -957,15 +957,15 @@ Public Class FrmDispGraph
         End If
         If LogFileInfo.Comment.Length = 0 Then
             y = CInt(y + Line_Height) '改行する
-            str = "備考　　　　　　："
+            str = PRINT_TITLE_COMMENT
             e.Graphics.DrawString(str, font, Brushes.Black, x, y)
         Else
             For i As Integer = 0 To LogFileInfo.Comment.Length - 1
                 y = CInt(y + Line_Height) '改行する
                 If i = 0 Then
-                    str = "備考　　　　　　："
+                    str = PRINT_TITLE_COMMENT
                 Else
-                    str = "　　　　　　　　　"
+                    str = PRINT_TITLE_COMMENT_SPACE
                 End If
                 str2 = ""
                 length = 0
@@ -998,7 +998,7 @@ Public Class FrmDispGraph
                         str2 = str2.Substring(0, str2.Length - 1)
                         e.Graphics.DrawString(str + str2, font, Brushes.Black, x, y)
                         str2 = ""
-                        str = "　　　　　　　　　"
+                        str = PRINT_TITLE_COMMENT_SPACE
                         y = CInt(y + Line_Height) '改行する
                     End If
                 Loop
@@ -1006,15 +1006,15 @@ Public Class FrmDispGraph
         End If
 
         y = CInt(y + Line_Height) '改行する
-        str = "記録開始日時　　：" & LogFileInfo.LogFileData.StartDateTime.ToString("yyyy年MM月dd日 HH時mm分ss秒")
+        str = PRINT_TITLE_START_DATETIME & LogFileInfo.LogFileData.StartDateTime.ToString(LOGFILE_DATETIME_FORMAT)
         e.Graphics.DrawString(str, font, Brushes.Black, x, y)
 
         y = CInt(y + Line_Height) '改行する
-        str = "記録終了日時　　：" & LogFileInfo.LogFileData.EndDateTime.ToString("yyyy年MM月dd日 HH時mm分ss秒")
+        str = PRINT_TITLE_END_DATETIME & LogFileInfo.LogFileData.EndDateTime.ToString(LOGFILE_DATETIME_FORMAT)
         e.Graphics.DrawString(str, font, Brushes.Black, x, y)
 
         y = CInt(y + Line_Height) '改行する
-        str = "記録間隔　　　　：" & LogFileInfo.LogFileData.LogInterval.ToString & "秒"
+        str = PRINT_TITLE_LOG_INTERVAL & LogFileInfo.LogFileData.LogInterval.ToString & "秒"
         e.Graphics.DrawString(str, font, Brushes.Black, x, y)
 
         y = CInt(y + Line_Height * 2)          'グラフ開始位置に改行

@@ -20,8 +20,8 @@ Public Class FrmLogData
 
         With LogFileInfo
             ' HH gives a 24-hour clock.
-            txtStartDateTime.Text = .LogFileData.StartDateTime.ToString("yyyy年MM月dd日 HH時mm分ss秒")
-            txtEndDateTime.Text = .LogFileData.EndDateTime.ToString("yyyy年MM月dd日 HH時mm分ss秒")
+            txtStartDateTime.Text = .LogFileData.StartDateTime.ToString(LOGFILE_DATETIME_FORMAT)
+            txtEndDateTime.Text = .LogFileData.EndDateTime.ToString(LOGFILE_DATETIME_FORMAT)
             txtMeasureLocation.Text = .MeasureLocation
             txtPerson.Text = .Person
             ' Each element of Comment is shown as its own line. A log read from the device has no
@@ -79,10 +79,10 @@ Public Class FrmLogData
 
         'ファイル保存ダイアログを表示
         With dlgFileSave
-            .InitialDirectory = "C:\VALRAVIA\Data"
-            .DefaultExt = ".csv"
-            .FileName = "*.csv"
-            .Filter = "カンマ区切りファイル(*.csv)|*.csv"
+            .InitialDirectory = DATA_SAVE_FOLDER
+            .DefaultExt = DATA_FILE_EXT
+            .FileName = "*" & DATA_FILE_EXT
+            .Filter = DATA_FILE_FILTER
             ' CheckFileExists off allows a new file name, and OverwritePrompt asks before an
             ' existing file is replaced.
             .CheckFileExists = False

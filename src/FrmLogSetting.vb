@@ -126,9 +126,9 @@ Public Class FrmLogSetting
             .ForeColor = Color.Black
 
             If ChkDateEnable.Checked Then
-                .Text = dtStartTime.AddSeconds(DiffLogCount).ToString("yyyy/MM/dd HH:mm:ss")
+                .Text = dtStartTime.AddSeconds(DiffLogCount).ToString(LOGDATA_DATETIME_FORMAT)
             Else
-                .Text = dtStartTime.AddSeconds(DiffLogCount).ToString("HH:mm:ss")
+                .Text = dtStartTime.AddSeconds(DiffLogCount).ToString(LOGDATA_TIME_FORMAT)
             End If
         End With
 
@@ -201,7 +201,7 @@ SkipSub:
                 ' RetryCount is not reset in this method, so timeouts here also count toward the
                 ' limit in the next loop.
                 RetryCount += 1
-                If RetryCount >= 3 Then
+                If RetryCount >= RETRY_MAX Then
                     DispMessage_Error_NoResponse()
                     GoTo SkipSetting
                 End If
@@ -229,7 +229,7 @@ SkipSub:
             ret = Comm_WLG(SetData, returndata)
             If ret = EnumCOMM_RESPONSE.COMM_RES_TIMEOUT Then
                 RetryCount += 1
-                If RetryCount >= 3 Then
+                If RetryCount >= RETRY_MAX Then
                     DispMessage_Error_NoResponse()
                     GoTo SkipSetting
                 End If

@@ -33,14 +33,14 @@ Public Class FrmMain
         Load_Registry()
 
         'データディレクトリーチェック
-        If System.IO.Directory.Exists("C:\VALRAVIA\Data") = False Then
+        If System.IO.Directory.Exists(DATA_SAVE_FOLDER) = False Then
             ' ErrorLogFile_Save appends to a file in this folder, so the folder must exist before
             ' any device reply can fail to parse.
-            MkDir("C:\VALRAVIA\Data")
+            MkDir(DATA_SAVE_FOLDER)
         End If
         ' The maker menu is shown only when SystemPassword equals this fixed value. Button_Enable
         ' changes Enabled but never Visible, so a hidden button stays hidden.
-        If SystemPassword = "sst" Then
+        If SystemPassword = SYSTEM_PASSWORD Then
             BtnMakerSetup.Visible = True
             LblMakerSetupTitle.Visible = True
         Else
@@ -157,9 +157,9 @@ Public Class FrmMain
                         ' done and 4 means the device is logging. Any other value shows no
                         ' message.
                         Select Case CInt(rs.Split(",")(0).Substring(1, 1))
-                            Case 0
+                            Case EnumDEVICE_STATUS_CODE.DEVICE_STATUS_OK
                                 DispMessage_Finish_SetLed(SetData.LedMode)
-                            Case 4
+                            Case EnumDEVICE_STATUS_CODE.DEVICE_STATUS_ERROR
                                 'ロギング中エラー
                                 DispMessage_Error_SetLogging()
                         End Select
@@ -168,7 +168,7 @@ Public Class FrmMain
                     ' the device did not answer.
                     Case EnumCOMM_RESPONSE.COMM_RES_TIMEOUT
                         RetryCount += 1
-                        If RetryCount >= 3 Then
+                        If RetryCount >= RETRY_MAX Then
                             DispMessage_Error_NoResponse()
                             Exit Do
                         End If
@@ -206,16 +206,16 @@ Public Class FrmMain
                 Select Case res
                     Case EnumCOMM_RESPONSE.COMM_RES_OK
                         Select Case CInt(rs.Split(",")(0).Substring(1, 1))
-                            Case 0
+                            Case EnumDEVICE_STATUS_CODE.DEVICE_STATUS_OK
                                 DispMessage_Finish_SetAsc(SetData.AscMode)
-                            Case 4
+                            Case EnumDEVICE_STATUS_CODE.DEVICE_STATUS_ERROR
                                 'ロギング中エラー
                                 DispMessage_Error_SetLogging()
                         End Select
                         Exit Do
                     Case EnumCOMM_RESPONSE.COMM_RES_TIMEOUT
                         RetryCount += 1
-                        If RetryCount >= 3 Then
+                        If RetryCount >= RETRY_MAX Then
                             DispMessage_Error_NoResponse()
                             Exit Do
                         End If
@@ -253,16 +253,16 @@ Public Class FrmMain
                 Select Case res
                     Case EnumCOMM_RESPONSE.COMM_RES_OK
                         Select Case CInt(rs.Split(",")(0).Substring(1, 1))
-                            Case 0
+                            Case EnumDEVICE_STATUS_CODE.DEVICE_STATUS_OK
                                 DispMessage_Finish_SetFan(SetData.FanMode)
-                            Case 4
+                            Case EnumDEVICE_STATUS_CODE.DEVICE_STATUS_ERROR
                                 'ロギング中エラー
                                 DispMessage_Error_SetLogging()
                         End Select
                         Exit Do
                     Case EnumCOMM_RESPONSE.COMM_RES_TIMEOUT
                         RetryCount += 1
-                        If RetryCount >= 3 Then
+                        If RetryCount >= RETRY_MAX Then
                             DispMessage_Error_NoResponse()
                             Exit Do
                         End If
@@ -321,7 +321,7 @@ Public Class FrmMain
                         ' UBound(rdt)=13だとCCS-1
                         If UBound(rdt) = 13 Then
                             ' "VELRANEX"がある場合 VELRANEX-1判断
-                            If Trim(Strings.Left(rdt(13), "VELRANEX".Length)) = "VELRANEX" Then
+                            If Trim(Strings.Left(rdt(13), DEVICE_CHECK_CODE.Length)) = DEVICE_CHECK_CODE Then
                                 With DeviceInfo
                                     ' The status digit is parsed, but every value is accepted
                                     ' here.
@@ -365,7 +365,7 @@ Public Class FrmMain
 
                     Case EnumCOMM_RESPONSE.COMM_RES_TIMEOUT
                         RetryCount += 1
-                        If RetryCount >= 3 Then
+                        If RetryCount >= RETRY_MAX Then
                             DispMessage_Error_NoResponse()
                             Exit Do
                         End If
@@ -397,12 +397,12 @@ Public Class FrmMain
                                 Dim mi = CInt(rdt(1).Substring(10, 2))
                                 Dim s = CInt(rdt(1).Substring(12, 2))
                                 clock = New Date(y, m, d, h, mi, s)
-                                DeviceInfo.Clock = clock.ToString("yyyy/MM/dd HH:mm:ss")
+                                DeviceInfo.Clock = clock.ToString(CLOCK_DATETIME_FORMAT)
                         End Select
                         Exit Do
                     Case EnumCOMM_RESPONSE.COMM_RES_TIMEOUT
                         RetryCount += 1
-                        If RetryCount >= 3 Then
+                        If RetryCount >= RETRY_MAX Then
                             DispMessage_Error_NoResponse()
                             Exit Do
                         End If
@@ -486,7 +486,7 @@ Public Class FrmMain
                                 RetryCount += 1
                                 ' After the third timeout on one file the listing ends without a
                                 ' message.
-                                If RetryCount >= 3 Then
+                                If RetryCount >= RETRY_MAX Then
                                     TmrTick.Stop()
                                     PnlProgress.Visible = False
                                     GoTo COMM_END
@@ -547,17 +547,17 @@ COMM_END:
                     Select Case res
                         Case EnumCOMM_RESPONSE.COMM_RES_OK
                             Select Case CInt(rs.Split(",")(0).Substring(1, 1))
-                                Case 0
+                                Case EnumDEVICE_STATUS_CODE.DEVICE_STATUS_OK
                                     '完了メッセージ
                                     DispMessage_Finish_LogFileErase()
-                                Case 4
+                                Case EnumDEVICE_STATUS_CODE.DEVICE_STATUS_ERROR
                                     'ロギング中エラー
                                     DispMessage_Error_LogFileErase()
                             End Select
                             Exit Do
                         Case EnumCOMM_RESPONSE.COMM_RES_TIMEOUT
                             RetryCount += 1
-                            If RetryCount >= 3 Then
+                            If RetryCount >= RETRY_MAX Then
                                 DispMessage_Error_NoResponse()
                                 Exit Do
                             End If
@@ -604,17 +604,17 @@ COMM_END:
                     Case EnumCOMM_RESPONSE.COMM_RES_OK
                         rdt = rs.Split(",")
                         Select Case CInt(rdt(0).Substring(1, 1))
-                            Case 0
+                            Case EnumDEVICE_STATUS_CODE.DEVICE_STATUS_OK
                                 '完了
                                 DispMessage_Finish_SetClock()
-                            Case 4
+                            Case EnumDEVICE_STATUS_CODE.DEVICE_STATUS_ERROR
                                 'ロギング中エラー
                                 DispMessage_Error_SetClock()
                         End Select
                         Exit Do
                     Case EnumCOMM_RESPONSE.COMM_RES_TIMEOUT
                         RetryCount += 1
-                        If RetryCount >= 3 Then
+                        If RetryCount >= RETRY_MAX Then
                             DispMessage_Error_NoResponse()
                             Exit Do
                         End If
@@ -638,7 +638,7 @@ COMM_END:
                         rdt = rs.Split(",")
                         ' Unlike BtnGetInfo_Click, only status 0 updates the displayed clock here.
                         Select Case CInt(rdt(0).Substring(1, 1))
-                            Case 0
+                            Case EnumDEVICE_STATUS_CODE.DEVICE_STATUS_OK
                                 Dim y = CInt(rdt(1).Substring(0, 4))
                                 Dim m = CInt(rdt(1).Substring(4, 2))
                                 Dim d = CInt(rdt(1).Substring(6, 2))
@@ -646,12 +646,12 @@ COMM_END:
                                 Dim mi = CInt(rdt(1).Substring(10, 2))
                                 Dim s = CInt(rdt(1).Substring(12, 2))
                                 clock = New Date(y, m, d, h, mi, s)
-                                DeviceInfo.Clock = clock.ToString("yyyy/MM/dd HH:mm:ss")
+                                DeviceInfo.Clock = clock.ToString(CLOCK_DATETIME_FORMAT)
                         End Select
                         Exit Do
                     Case EnumCOMM_RESPONSE.COMM_RES_TIMEOUT
                         RetryCount += 1
-                        If RetryCount >= 3 Then
+                        If RetryCount >= RETRY_MAX Then
                             DispMessage_Error_NoResponse()
                             Exit Do
                         End If
@@ -689,21 +689,21 @@ COMM_END:
 
         If LogDataGetFlag = True Then
             Get_LogData_UserStop()
-            BtnGetLogData.Text = "取得開始"
+            BtnGetLogData.Text = LABEL_GET_LOGDATA_START
         Else
-            BtnGetLogData.Text = "取得中止"
+            BtnGetLogData.Text = LABEL_GET_LOGDATA_STOP
             res = Get_LogData_Start()
             ' The buttons are re-enabled before the modal data window opens, so the main form is
             ' usable again once that window closes.
             If res = EnumCOMM_RESPONSE.COMM_RES_OK Then
-                BtnGetLogData.Text = "取得開始"
+                BtnGetLogData.Text = LABEL_GET_LOGDATA_START
                 'ボタンを有効にする
                 Button_Enable()
                 '   表示-----
                 FrmLogData.ShowDialog()
                 FrmLogData.Dispose()
             Else
-                BtnGetLogData.Text = "取得開始"
+                BtnGetLogData.Text = LABEL_GET_LOGDATA_START
             End If
         End If
         'ボタンを有効にする
@@ -750,9 +750,9 @@ COMM_END:
     ''' </summary>
     Private Sub ErrorLogFile_Save(rdt As String)
         Dim objWriter As System.IO.StreamWriter =
-            My.Computer.FileSystem.OpenTextFileWriter("C:\VALRAVIA\Data\ErrorLog.txt", True, System.Text.Encoding.GetEncoding("Shift-JIS"))
+            My.Computer.FileSystem.OpenTextFileWriter(ERROR_LOG_FILE, True, System.Text.Encoding.GetEncoding("Shift-JIS"))
 
-        objWriter.WriteLine(Now.ToString("yyyy/MM/dd HH:mm:ss") & "," &
+        objWriter.WriteLine(Now.ToString(LOGDATA_DATETIME_FORMAT) & "," &
                     rdt)
         objWriter.Flush()
         objWriter.Close()
@@ -823,7 +823,7 @@ COMM_END:
             ' at 1.
             For i = 1 To UBound(DeviceInfo.LogFileInfo)
                 With DeviceInfo.LogFileInfo(i)
-                    DgvLogFile.Rows.Add(i, .LogFileData.StartDateTime.ToString("yyyy/MM/dd HH:mm:ss"), .LogFileData.EndDateTime.ToString("yyyy/MM/dd HH:mm:ss"), .LogFileData.LogDataCount)
+                    DgvLogFile.Rows.Add(i, .LogFileData.StartDateTime.ToString(LOGDATA_DATETIME_FORMAT), .LogFileData.EndDateTime.ToString(LOGDATA_DATETIME_FORMAT), .LogFileData.LogDataCount)
                 End With
             Next
             'ログファイル一覧のSelect解除
@@ -861,22 +861,22 @@ COMM_END:
                         'デバイスエラー
                         DispMessage_Error_CommIo()
                         Get_LogData_ErrorStop()
-                        BtnGetLogData.Text = "取得開始"
+                        BtnGetLogData.Text = LABEL_GET_LOGDATA_START
                         GoTo ERR_OVER
                     Case EnumCOMM_RESPONSE.COMM_RES_OK
                         Dim logrs As Integer
                         'Case EnumCOMM_RESPONSE.COMM_RES_OKの時
                         logrs = CInt(LogReceiveData.Split(",")(0).Substring(1, 1))
                         Select Case logrs
-                            Case 0
+                            Case EnumDEVICE_STATUS_CODE.DEVICE_STATUS_OK
                                 'データ取得完了
                                 PrgDataGetCount.Value = DeviceInfo.LogFileInfo(LogFileSelect).LogFileData.LogDataCount
-                            Case 4
+                            Case EnumDEVICE_STATUS_CODE.DEVICE_STATUS_ERROR
                                 'ロギング中エラー
                                 TmrTick.Stop()
                                 .Visible = False
                                 DispMessage_Error_GetLog()
-                                BtnGetLogData.Text = "取得開始"
+                                BtnGetLogData.Text = LABEL_GET_LOGDATA_START
                                 res = logrs
                                 GoTo ERR_OVER
                         End Select
@@ -885,12 +885,12 @@ COMM_END:
                         'タイムアウトエラー
                         DispMessage_Error_CommTimeout()
                         Get_LogData_ErrorStop()
-                        BtnGetLogData.Text = "取得開始"
+                        BtnGetLogData.Text = LABEL_GET_LOGDATA_START
                         GoTo ERR_OVER
                     Case Else
                         'その他エラー
                         Get_LogData_ErrorStop()
-                        BtnGetLogData.Text = "取得開始"
+                        BtnGetLogData.Text = LABEL_GET_LOGDATA_START
                         GoTo ERR_OVER
                 End Select
 
@@ -943,7 +943,7 @@ ERR_OVER:
         Dim st As Integer
 
         '本体に中止コードをUSB送信
-        Usb.Send((Chr(21)))
+        Usb.Send(Chr(NAK))
 
         'キャンセルフラグをセット
         CommCancelFlag = True
@@ -1032,14 +1032,13 @@ ERR_OVER:
         LblLogSettingTitle.Enabled = BtnLogSetting.Enabled
     End Sub
     ''' <summary>
-    ''' The image follows the caption, so these strings must match the Text values set elsewhere
-    ''' exactly.
+    ''' The image follows the caption.
     ''' </summary>
     Private Sub BtnGetLogData_TextChanged(sender As Object, e As EventArgs) Handles BtnGetLogData.TextChanged
         Select Case BtnGetLogData.Text
-            Case "取得開始"
+            Case LABEL_GET_LOGDATA_START
                 BtnGetLogData.Image = My.Resources.imgStart
-            Case "取得中止"
+            Case LABEL_GET_LOGDATA_STOP
                 BtnGetLogData.Image = My.Resources.imgStop
         End Select
     End Sub

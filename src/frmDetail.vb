@@ -45,14 +45,14 @@ Public Class FrmDetail
                 LblDateEnable.Enabled = True
                 If .Logging_DateEnable Then         '日付設定
                     LblDateEnable.Text = "有効"
-                    LblLogStartDateTime.Text = .LoggingStartTime.ToString("yyyy/MM/dd HH:mm:ss")    'タイマーロギング【開始】設定
-                    LblLogEndDateTime.Text = .LoggingEndTime.ToString("yyyy/MM/dd HH:mm:ss")        'タイマーロギング【終了】時間設定
+                    LblLogStartDateTime.Text = .LoggingStartTime.ToString(LOGDATA_DATETIME_FORMAT)    'タイマーロギング【開始】設定
+                    LblLogEndDateTime.Text = .LoggingEndTime.ToString(LOGDATA_DATETIME_FORMAT)        'タイマーロギング【終了】時間設定
                 Else
                     LblDateEnable.Text = "無効"
                     ' Only the time comes from the value. The dashes are copied literally, and "/"
                     ' becomes the current culture's date separator.
-                    LblLogStartDateTime.Text = .LoggingStartTime.ToString("----/--/-- HH:mm:ss")
-                    LblLogEndDateTime.Text = .LoggingEndTime.ToString("----/--/-- HH:mm:ss")
+                    LblLogStartDateTime.Text = .LoggingStartTime.ToString(LOGDATA_DATETIME_TIMEONLY_FORMAT)
+                    LblLogEndDateTime.Text = .LoggingEndTime.ToString(LOGDATA_DATETIME_TIMEONLY_FORMAT)
                 End If
                 ' 0 means logging ends at a date and time; any other value means it ends after a
                 ' duration in minutes. This overrides the Enabled settings made just above, so it

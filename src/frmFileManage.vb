@@ -61,8 +61,8 @@ Public Class FrmFilemanage
                 With LogFileInfo
                     .FileName = System.IO.Path.GetFileName(FileList(lstDataFile.SelectedIndex))
 
-                    lblStartDateTime.Text = .LogFileData.StartDateTime.ToString("yyyy年MM月dd日 HH時mm分ss秒")
-                    lblEndDateTime.Text = .LogFileData.EndDateTime.ToString("yyyy年MM月dd日 HH時mm分ss秒")
+                    lblStartDateTime.Text = .LogFileData.StartDateTime.ToString(LOGFILE_DATETIME_FORMAT)
+                    lblEndDateTime.Text = .LogFileData.EndDateTime.ToString(LOGFILE_DATETIME_FORMAT)
                     lblMeasureLocation.Text = .MeasureLocation
                     lblPerson.Text = .Person
                     lblComment.Text = ""
@@ -150,7 +150,7 @@ Public Class FrmFilemanage
 
         ' An empty folder gives a zero-length array. UBound is then -1, ReDim makes an empty array
         ' and the loop does not run. A missing folder throws.
-        FileList = System.IO.Directory.GetFiles("C:\VALRAVIA\Data", "*.csv")
+        FileList = System.IO.Directory.GetFiles(DATA_SAVE_FOLDER, "*" & DATA_FILE_EXT)
         ReDim FileListText(UBound(FileList))
         For I = 0 To UBound(FileList)
             FileListText(I) = System.IO.Path.GetFileName(FileList(I))
@@ -217,30 +217,30 @@ Public Class FrmFilemanage
         PageHeight = e.MarginBounds.Y
 
         ' 備考列の印字幅を指定（全角２６字分）
-        TextWidth = e.Graphics.MeasureString("備考　　　　　　：１２３４５６７８９０１２３４５６７８９０１２３", PrintFont).Width
+        TextWidth = e.Graphics.MeasureString(PRINT_TITLE_COMMENT & "１２３４５６７８９０１２３４５６７８９０１２３", PrintFont).Width
 
         ' ログファイル情報の印字
         With LogFileInfo
-            StrMessage = "測定場所　　　　：" & .MeasureLocation
+            StrMessage = PRINT_TITLE_MEASURE_LOCATION & .MeasureLocation
             e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
             ' PageHeight is an Integer, so each Single line height is rounded on assignment. For
             ' example, 100 + 16.4 stores 116.
             PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
-            StrMessage = "記録者　　　　　：" & .Person
+            StrMessage = PRINT_TITLE_PERSON & .Person
             e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
             If .Comment.Length = 0 Then
                 PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
-                StrMessage = "備考　　　　　　："
+                StrMessage = PRINT_TITLE_COMMENT
                 e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
             Else
                 For I = 0 To .Comment.Length - 1
                     PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
                     If I = 0 Then
-                        StrMessage = "備考　　　　　　："
+                        StrMessage = PRINT_TITLE_COMMENT
                     Else
-                        StrMessage = "　　　　　　　　　"
+                        StrMessage = PRINT_TITLE_COMMENT_SPACE
                     End If
 
                     CommentPrint = ""
@@ -264,7 +264,7 @@ Public Class FrmFilemanage
                             CommentPrint = CommentPrint.Substring(0, CommentPrint.Length - 1)
                             e.Graphics.DrawString(StrMessage & CommentPrint, PrintFont, Brushes.Black, PageLeft, PageHeight)
                             CommentPrint = ""
-                            StrMessage = "　　　　　　　　　"
+                            StrMessage = PRINT_TITLE_COMMENT_SPACE
                             PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
                         End If
                     Loop
@@ -273,67 +273,67 @@ Public Class FrmFilemanage
             End If
 
             PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
-            StrMessage = "記録開始日時　　：" & .LogFileData.StartDateTime.ToString("yyyy年MM月dd日 HH時mm分ss秒")
+            StrMessage = PRINT_TITLE_START_DATETIME & .LogFileData.StartDateTime.ToString(LOGFILE_DATETIME_FORMAT)
             e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
             PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
-            StrMessage = "記録終了日時　　：" & .LogFileData.EndDateTime.ToString("yyyy年MM月dd日 HH時mm分ss秒")
+            StrMessage = PRINT_TITLE_END_DATETIME & .LogFileData.EndDateTime.ToString(LOGFILE_DATETIME_FORMAT)
             e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
             PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
-            StrMessage = "記録間隔　　　　：" & .LogFileData.LogInterval.ToString & "秒"
+            StrMessage = PRINT_TITLE_LOG_INTERVAL & .LogFileData.LogInterval.ToString & "秒"
             e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
             PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
-            StrMessage = "データ数　　　　：" & .LogFileData.LogDataCount.ToString
+            StrMessage = PRINT_TITLE_LOG_DATA_COUNT & .LogFileData.LogDataCount.ToString
             e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
             ' Manual logging prints the timer labels with no values. Only timer mode fills them
             ' in.
             If Not .LogFileData.LoggingTimerFlag Then
                 PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
-                StrMessage = "ロギングモード　：手動ロギング"
+                StrMessage = PRINT_TITLE_SET_LOG_MODE & "手動ロギング"
                 e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
                 PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
-                StrMessage = "日付設定　　　　："
+                StrMessage = PRINT_TITLE_SET_DATE_ENABLE
                 e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
                 PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
-                StrMessage = "開始日時　　　　："
+                StrMessage = PRINT_TITLE_SET_START_DATETIME
                 e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
                 PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
-                StrMessage = "ロギング終了条件："
+                StrMessage = PRINT_TITLE_SET_LOG_END_SELECT
                 e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
                 PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
-                StrMessage = "終了日時　　　　："
+                StrMessage = PRINT_TITLE_SET_END_DATETIME
                 e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
                 PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
-                StrMessage = "終了時間　　　　："
+                StrMessage = PRINT_TITLE_SET_END_TIME
                 e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
             Else
                 PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
-                StrMessage = "ロギングモード　：タイマー自動ロギング"
+                StrMessage = PRINT_TITLE_SET_LOG_MODE & "タイマー自動ロギング"
                 e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
                 PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
                 If .LogFileData.Logging_DateEnable Then
-                    StrMessage = "日付設定　　　　：有効"
+                    StrMessage = PRINT_TITLE_SET_DATE_ENABLE & "有効"
                 Else
-                    StrMessage = "日付設定　　　　：無効"
+                    StrMessage = PRINT_TITLE_SET_DATE_ENABLE & "無効"
                 End If
 
                 e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
                 PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
                 If .LogFileData.Logging_DateEnable Then
-                    StrMessage = "開始日時　　　　：" & .LogFileData.LoggingStartDateTime.ToString("yyyy/MM/dd HH:mm:ss")
+                    StrMessage = PRINT_TITLE_SET_START_DATETIME & .LogFileData.LoggingStartDateTime.ToString(LOGDATA_DATETIME_FORMAT)
                 Else
                     ' Only the time is printed here; the date part is replaced by literal dashes.
-                    StrMessage = "開始日時　　　　：" & .LogFileData.LoggingStartDateTime.ToString("----/--/-- HH:mm:ss")
+                    StrMessage = PRINT_TITLE_SET_START_DATETIME & .LogFileData.LoggingStartDateTime.ToString(LOGDATA_DATETIME_TIMEONLY_FORMAT)
                 End If
                 e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
@@ -341,39 +341,39 @@ Public Class FrmFilemanage
                 ' 0 means the end is set by date and time. Any other value means it is set by
                 ' duration.
                 If .LogFileData.LoggingEndSelect = 0 Then
-                    StrMessage = "ロギング終了条件：終了日時"
+                    StrMessage = PRINT_TITLE_SET_LOG_END_SELECT & "終了日時"
                 Else
-                    StrMessage = "ロギング終了条件：終了時間"
+                    StrMessage = PRINT_TITLE_SET_LOG_END_SELECT & "終了時間"
                 End If
 
                 e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
                 PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
                 If .LogFileData.Logging_DateEnable Then
-                    StrMessage = "終了日時　　　　：" & .LogFileData.LoggingEndDateTime.ToString("yyyy/MM/dd HH:mm:ss")
+                    StrMessage = PRINT_TITLE_SET_END_DATETIME & .LogFileData.LoggingEndDateTime.ToString(LOGDATA_DATETIME_FORMAT)
                 Else
-                    StrMessage = "終了日時　　　　：" & .LogFileData.LoggingEndDateTime.ToString("----/--/-- HH:mm:ss")
+                    StrMessage = PRINT_TITLE_SET_END_DATETIME & .LogFileData.LoggingEndDateTime.ToString(LOGDATA_DATETIME_TIMEONLY_FORMAT)
                 End If
                 e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
                 PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
-                StrMessage = "終了時間　　　　：" & .LogFileData.LoggingTime.ToString & "分"
+                StrMessage = PRINT_TITLE_SET_END_TIME & .LogFileData.LoggingTime.ToString & "分"
                 e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
             End If
 
             PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
             If .LogFileData.AscMode = 0 Then
-                StrMessage = "CO2自動校正機能 ：ＯＦＦ"
+                StrMessage = PRINT_TITLE_SET_CO2_ASC & "ＯＦＦ"
             Else
-                StrMessage = "CO2自動校正機能 ：ＯＮ"
+                StrMessage = PRINT_TITLE_SET_CO2_ASC & "ＯＮ"
             End If
             e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
             PageHeight = PageHeight + PrintFont.GetHeight(e.Graphics)
             If .LogFileData.FanMode = 0 Then
-                StrMessage = "吸引ＦＡＮ　　　：ＯＦＦ"
+                StrMessage = PRINT_TITLE_SET_FAN & "ＯＦＦ"
             Else
-                StrMessage = "吸引ＦＡＮ　　　：ＯＮ"
+                StrMessage = PRINT_TITLE_SET_FAN & "ＯＮ"
             End If
             e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)
 
@@ -381,13 +381,13 @@ Public Class FrmFilemanage
 
             Select Case .LogFileData.LogLedMode
                 Case 0
-                    StrMessage = "ロギング時LED 　：消灯"
+                    StrMessage = PRINT_TITLE_SET_LED & "消灯"
 
                 Case 1
-                    StrMessage = "ロギング時LED 　：点灯"
+                    StrMessage = PRINT_TITLE_SET_LED & "点灯"
 
                 Case 2
-                    StrMessage = "ロギング時LED 　：10秒自動消灯"
+                    StrMessage = PRINT_TITLE_SET_LED & "10秒自動消灯"
 
             End Select
             e.Graphics.DrawString(StrMessage, PrintFont, Brushes.Black, PageLeft, PageHeight)

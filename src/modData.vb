@@ -81,13 +81,13 @@ Module modData
             nRow = DataSet_Temp.Tables(0).NewRow
             ' No counts from 1, while the array index starts at 0.
             nRow.Item(0) = L_count + 1
-            nRow.Item(1) = MeasureData(L_count).MeasureDateTime.ToString("yyyy/MM/dd HH:mm:ss")
+            nRow.Item(1) = MeasureData(L_count).MeasureDateTime.ToString(LOGDATA_DATETIME_FORMAT)
             ' Values are rounded as text and converted back into the Single columns, so a Co of
             ' 12.34 is stored as 12.3 and a Co2 of 415.6 as 416.
-            nRow.Item(2) = MeasureData(L_count).Co.ToString("0.0")
-            nRow.Item(3) = MeasureData(L_count).Co2.ToString("0")
-            nRow.Item(4) = MeasureData(L_count).Temp.ToString("0.0")
-            nRow.Item(5) = MeasureData(L_count).Humi.ToString("0.0")
+            nRow.Item(2) = MeasureData(L_count).Co.ToString(CO_FORMAT)
+            nRow.Item(3) = MeasureData(L_count).Co2.ToString(CO2_FORMAT)
+            nRow.Item(4) = MeasureData(L_count).Temp.ToString(TEMP_FORMAT)
+            nRow.Item(5) = MeasureData(L_count).Humi.ToString(HUMI_FORMAT)
             nRow.Item(6) = MeasureData(L_count).PowerFail.ToString()
             DataSet_Temp.Tables(0).Rows.Add(nRow)
         Next
@@ -124,11 +124,11 @@ Module modData
         For L_count As Integer = 0 To UBound(EditMeasureData)
             nRow = DataSet_Temp.Tables(0).NewRow
             nRow.Item(0) = L_count + 1
-            nRow.Item(1) = EditMeasureData(L_count).MeasureDateTime.ToString("yyyy/MM/dd HH:mm:ss")
-            nRow.Item(2) = EditMeasureData(L_count).Co.ToString("0.0")
-            nRow.Item(3) = EditMeasureData(L_count).Co2.ToString("0")
-            nRow.Item(4) = EditMeasureData(L_count).Temp.ToString("0.0")
-            nRow.Item(5) = EditMeasureData(L_count).Humi.ToString("0.0")
+            nRow.Item(1) = EditMeasureData(L_count).MeasureDateTime.ToString(LOGDATA_DATETIME_FORMAT)
+            nRow.Item(2) = EditMeasureData(L_count).Co.ToString(CO_FORMAT)
+            nRow.Item(3) = EditMeasureData(L_count).Co2.ToString(CO2_FORMAT)
+            nRow.Item(4) = EditMeasureData(L_count).Temp.ToString(TEMP_FORMAT)
+            nRow.Item(5) = EditMeasureData(L_count).Humi.ToString(HUMI_FORMAT)
             nRow.Item(6) = EditMeasureData(L_count).PowerFail.ToString
             DataSet_Temp.Tables(0).Rows.Add(nRow)
         Next

@@ -24,15 +24,15 @@ Module modLogDataFile
         sw = My.Computer.FileSystem.OpenTextFileWriter(FileName, False, System.Text.Encoding.GetEncoding("Shift-JIS"))   '書き込む
 
         'シリアルNO記録
-        sw.WriteLine("VALRAVIA")
+        sw.WriteLine(APP_NAME)
 
         '//----        ------- STARTヘッダー情報の書き出し ----------
         ''ヘッダー情報として「保存ファイル名」「測定場所」「記載者」「備考」の4つを書く
-        sw.WriteLine("保存ファイル名" & "," & LogFileName)
-        sw.WriteLine("測定場所" & "," & LogFileInfo.MeasureLocation)
-        sw.WriteLine("記録者" & "," & LogFileInfo.Person)
+        sw.WriteLine(TITLE_SAVE_FILE_NAME & "," & LogFileName)
+        sw.WriteLine(TITLE_MEASURE_LOCATION & "," & LogFileInfo.MeasureLocation)
+        sw.WriteLine(TITLE_PERSON & "," & LogFileInfo.Person)
 
-        sw.Write("備考")
+        sw.Write(TITLE_COMMENT)
         ' Each comment element becomes its own field, so the loader can rebuild the array from
         ' every field after the key. An empty Comment writes just the key and reloads as an empty
         ' array.
@@ -42,95 +42,95 @@ Module modLogDataFile
         sw.Write(vbCrLf)                        ' 改行コード追加
 
         ' Get_LogData reads this back with ja-JP culture parsing.
-        sw.WriteLine("記録開始日時" & "," & LogFileInfo.LogFileData.StartDateTime.ToString("yyyy年MM月dd日 HH時mm分ss秒"))
-        sw.WriteLine("記録終了日時" & "," & LogFileInfo.LogFileData.EndDateTime.ToString("yyyy年MM月dd日 HH時mm分ss秒"))
-        sw.WriteLine("記録間隔" & "," & (LogFileInfo.LogFileData.LogInterval).ToString)
+        sw.WriteLine(TITLE_START_DATETIME & "," & LogFileInfo.LogFileData.StartDateTime.ToString(LOGFILE_DATETIME_FORMAT))
+        sw.WriteLine(TITLE_END_DATETIME & "," & LogFileInfo.LogFileData.EndDateTime.ToString(LOGFILE_DATETIME_FORMAT))
+        sw.WriteLine(TITLE_LOG_INTERVAL & "," & LogFileInfo.LogFileData.LogInterval.ToString)
 
 
         ' The loader sizes MeasureData from this count, so the count must precede the sample rows
         ' and match how many there are.
-        sw.WriteLine("データ数" & "," & CStr(LogFileInfo.LogFileData.LogDataCount))
+        sw.WriteLine(TITLE_LOG_DATA_COUNT & "," & CStr(LogFileInfo.LogFileData.LogDataCount))
 
         '       追加
         If LogFileInfo.LogFileData.LoggingTimerFlag = False Then
             ' In manual mode the values are left empty. The loader skips empty 開始日時, 終了日時 and
             ' 終了時間. Empty 日付設定 and ロギング終了条件 reload as disabled and as LoggingEndSelect = 1.
-            sw.WriteLine("ロギングモード,手動ロギング")
-            sw.WriteLine("日付設定,")
-            sw.WriteLine("開始日時,")
-            sw.WriteLine("ロギング終了条件,")
-            sw.WriteLine("終了日時,")
-            sw.WriteLine("終了時間,")
+            sw.WriteLine(TITLE_SET_LOG_MODE & ",手動ロギング")
+            sw.WriteLine(TITLE_SET_DATE_ENABLE & ",")
+            sw.WriteLine(TITLE_SET_START_DATETIME & ",")
+            sw.WriteLine(TITLE_SET_LOG_END_SELECT & ",")
+            sw.WriteLine(TITLE_SET_END_DATETIME & ",")
+            sw.WriteLine(TITLE_SET_END_TIME & ",")
         Else
-            sw.WriteLine("ロギングモード,タイマー自動ロギング")
+            sw.WriteLine(TITLE_SET_LOG_MODE & ",タイマー自動ロギング")
 
             If LogFileInfo.LogFileData.Logging_DateEnable = True Then
-                sw.WriteLine("日付設定,有効")
+                sw.WriteLine(TITLE_SET_DATE_ENABLE & ",有効")
 
-                sw.WriteLine("開始日時," & LogFileInfo.LogFileData.LoggingStartDateTime.ToString("yyyy/MM/dd HH:mm:ss"))
+                sw.WriteLine(TITLE_SET_START_DATETIME & "," & LogFileInfo.LogFileData.LoggingStartDateTime.ToString(LOGDATA_DATETIME_FORMAT))
 
                 If LogFileInfo.LogFileData.LoggingEndSelect = 0 Then
-                    sw.WriteLine("ロギング終了条件,終了日時")
+                    sw.WriteLine(TITLE_SET_LOG_END_SELECT & ",終了日時")
                 Else
-                    sw.WriteLine("ロギング終了条件,終了時間")
+                    sw.WriteLine(TITLE_SET_LOG_END_SELECT & ",終了時間")
                 End If
 
-                sw.WriteLine("終了日時," & LogFileInfo.LogFileData.LoggingEndDateTime.ToString("yyyy/MM/dd HH:mm:ss"))
+                sw.WriteLine(TITLE_SET_END_DATETIME & "," & LogFileInfo.LogFileData.LoggingEndDateTime.ToString(LOGDATA_DATETIME_FORMAT))
             Else
-                sw.WriteLine("日付設定,無効")
+                sw.WriteLine(TITLE_SET_DATE_ENABLE & ",無効")
                 ' The 11-character "----/--/-- " prefix stands in for the date, and the loader
                 ' cuts it off with Substring(11). The "/" and ":" here are the current culture's
                 ' separators, on both write and read.
-                sw.WriteLine("開始日時," & LogFileInfo.LogFileData.LoggingStartDateTime.ToString("----/--/-- HH:mm:ss"))
+                sw.WriteLine(TITLE_SET_START_DATETIME & "," & LogFileInfo.LogFileData.LoggingStartDateTime.ToString(LOGDATA_DATETIME_TIMEONLY_FORMAT))
 
                 If LogFileInfo.LogFileData.LoggingEndSelect = 0 Then
-                    sw.WriteLine("ロギング終了条件,終了日時")
+                    sw.WriteLine(TITLE_SET_LOG_END_SELECT & ",終了日時")
                 Else
-                    sw.WriteLine("ロギング終了条件,終了時間")
+                    sw.WriteLine(TITLE_SET_LOG_END_SELECT & ",終了時間")
                 End If
 
-                sw.WriteLine("終了日時," & LogFileInfo.LogFileData.LoggingEndDateTime.ToString("----/--/-- HH:mm:ss"))
+                sw.WriteLine(TITLE_SET_END_DATETIME & "," & LogFileInfo.LogFileData.LoggingEndDateTime.ToString(LOGDATA_DATETIME_TIMEONLY_FORMAT))
             End If
 
             ' The loader strips every non-digit, so "120分" reads back as 120.
-            sw.WriteLine("終了時間," & CStr(LogFileInfo.LogFileData.LoggingTime.ToString) & "分")
+            sw.WriteLine(TITLE_SET_END_TIME & "," & LogFileInfo.LogFileData.LoggingTime.ToString & "分")
         End If
 
         '       追加
         If (LogFileInfo.LogFileData.AscMode = 0) Then
-            sw.WriteLine("CO2自動校正機能,OFF")
+            sw.WriteLine(TITLE_SET_CO2_ASC & ",OFF")
         Else
-            sw.WriteLine("CO2自動校正機能,ON")
+            sw.WriteLine(TITLE_SET_CO2_ASC & ",ON")
         End If
 
         If (LogFileInfo.LogFileData.FanMode = 0) Then
-            sw.WriteLine("吸引FAN,OFF")
+            sw.WriteLine(TITLE_SET_FAN & ",OFF")
         Else
-            sw.WriteLine("吸引FAN,ON")
+            sw.WriteLine(TITLE_SET_FAN & ",ON")
         End If
 
         ' A value outside 0–2 writes no line, so on reload LogLedMode keeps its previous value.
         Select Case LogFileInfo.LogFileData.LogLedMode
             Case 0
-                sw.WriteLine("ロギング時LED,消灯")
+                sw.WriteLine(TITLE_SET_LED & ",消灯")
             Case 1
-                sw.WriteLine("ロギング時LED,点灯")
+                sw.WriteLine(TITLE_SET_LED & ",点灯")
             Case 2
-                sw.WriteLine("ロギング時LED,10秒自動消灯")
+                sw.WriteLine(TITLE_SET_LED & ",10秒自動消灯")
             Case Else
         End Select
 
         ' The loader treats any unrecognised 7-field line as a sample, except this one starting
         ' with "No.".
-        sw.WriteLine("No." & "," & "日時" & "," & "CO[ppm]" & "," & "CO2[ppm]" & "," & "温度[℃]" & "," & "湿度[%RH]" & "," & "停電")
+        sw.WriteLine(TITLE_LOG_DATA_ITEM)
 
         For i = 1 To CInt(LogFileInfo.LogFileData.LogDataCount)
             sw.WriteLine("{0},{1},{2},{3},{4},{5},{6}", i.ToString, _
-                         LogData(i - 1).MeasureDateTime.ToString("yyyy/MM/dd HH:mm:ss"), _
-                         LogData(i - 1).Co.ToString("0.0"), _
-                         LogData(i - 1).Co2.ToString("0"), _
-                         LogData(i - 1).Temp.ToString("0.0"), _
-                         LogData(i - 1).Humi.ToString("0.0"), _
+                         LogData(i - 1).MeasureDateTime.ToString(LOGDATA_DATETIME_FORMAT), _
+                         LogData(i - 1).Co.ToString(CO_FORMAT), _
+                         LogData(i - 1).Co2.ToString(CO2_FORMAT), _
+                         LogData(i - 1).Temp.ToString(TEMP_FORMAT), _
+                         LogData(i - 1).Humi.ToString(HUMI_FORMAT), _
                          LogData(i - 1).PowerFail.ToString)
 
         Next
@@ -179,8 +179,8 @@ Module modLogDataFile
 
             Buff = strReadBuff(0).Split(CChar(","))
 
-            ' Parsed as (Buff(0) = "VALRAVIA") = False. A missing signature returns -1, not 1.
-            If Buff(0) = "VALRAVIA" = False Then
+            ' Parsed as (Buff(0) = APP_NAME) = False. A missing signature returns -1, not 1.
+            If Buff(0) = APP_NAME = False Then
                 Get_LogData = -1
                 Exit Function
             End If
@@ -194,16 +194,16 @@ Module modLogDataFile
                 ' Every key line except 備考 needs a comma. Otherwise reading its value throws and
                 ' the whole load returns 1.
                 Select Case Buff(0)
-                    Case "保存ファイル名"           'ファイル名
+                    Case TITLE_SAVE_FILE_NAME           'ファイル名
 
-                    Case "測定場所"
+                    Case TITLE_MEASURE_LOCATION
                         ' The whole rest of the line after the key, commas in the value included.
                         LogFileInfo.MeasureLocation = strReadBuff(Count).Substring(Buff(0).Length + 1)
 
-                    Case "記録者"
+                    Case TITLE_PERSON
                         LogFileInfo.Person = strReadBuff(Count).Substring(Buff(0).Length + 1)
 
-                    Case "備考"
+                    Case TITLE_COMMENT
                         ' "備考,a,b" gives Length 3 and Comment(0 To 1). A lone "備考" gives
                         ' ReDim(-1), an empty array.
                         ReDim LogFileInfo.Comment(Buff.Length - 2)
@@ -211,7 +211,7 @@ Module modLogDataFile
                             LogFileInfo.Comment(FF - 1) = Buff(FF)
                         Next
 
-                    Case "記録開始日時"
+                    Case TITLE_START_DATETIME
                         LogFileInfo.LogFileData.StartDateTime = CDate(DateTime.Parse(Buff(1), Cal, System.Globalization.DateTimeStyles.AssumeLocal))
 
                         ' Truncated to the hour: 10:37:12 becomes 10:00:00.
@@ -219,65 +219,65 @@ Module modLogDataFile
                             New DateTime(LogFileInfo.LogFileData.StartDateTime.Year, LogFileInfo.LogFileData.StartDateTime.Month, _
                             LogFileInfo.LogFileData.StartDateTime.Day, LogFileInfo.LogFileData.StartDateTime.Hour, 0, 0)
 
-                    Case "記録終了日時"
+                    Case TITLE_END_DATETIME
                         LogFileInfo.LogFileData.EndDateTime = CDate(DateTime.Parse(Buff(1), Cal, System.Globalization.DateTimeStyles.AssumeLocal))
 
-                    Case "記録間隔"
+                    Case TITLE_LOG_INTERVAL
                         LogFileInfo.LogFileData.LogInterval = CInt(Buff(1))
                         AmNum = CInt(Buff(1))
 
-                    Case "データ数"
+                    Case TITLE_LOG_DATA_COUNT
                         LogFileInfo.LogFileData.LogDataCount = CLng(Buff(1))
                         LoadedDataCount = 0
 
                         '                        MeasureData のサイズ定義
                         ReDim MeasureData(CInt(LogFileInfo.LogFileData.LogDataCount - 1&))
 
-                    Case "ロギングモード"
+                    Case TITLE_SET_LOG_MODE
                         If Buff(1) = "手動ロギング" Then
                             LogFileInfo.LogFileData.LoggingTimerFlag = False
                         Else
                             LogFileInfo.LogFileData.LoggingTimerFlag = True
                         End If
 
-                    Case "日付設定"
+                    Case TITLE_SET_DATE_ENABLE
                         If Buff(1) = "有効" Then
                             LogFileInfo.LogFileData.Logging_DateEnable = True
                         Else
                             LogFileInfo.LogFileData.Logging_DateEnable = False
                         End If
 
-                    Case "開始日時"
+                    Case TITLE_SET_START_DATETIME
                         If Buff(1) = "" Then
                             Continue For
                         End If
 
                         If LogFileInfo.LogFileData.Logging_DateEnable = True Then
-                            LogFileInfo.LogFileData.LoggingStartDateTime = CDate(DateTime.ParseExact(Buff(1), "yyyy/MM/dd HH:mm:ss", Nothing))
+                            LogFileInfo.LogFileData.LoggingStartDateTime = CDate(DateTime.ParseExact(Buff(1), LOGDATA_DATETIME_FORMAT, Nothing))
                         Else
                             ' Only the time is parsed, so the date part becomes the current date.
-                            LogFileInfo.LogFileData.LoggingStartDateTime = CDate(DateTime.ParseExact(Buff(1).Substring(11), "HH:mm:ss", Nothing))
+                            LogFileInfo.LogFileData.LoggingStartDateTime = CDate(DateTime.ParseExact(Buff(1).Substring(11), LOGDATA_TIME_FORMAT, Nothing))
                         End If
 
-                    Case "ロギング終了条件"
+                    Case TITLE_SET_LOG_END_SELECT
                         If Buff(1) = "終了日時" Then
                             LogFileInfo.LogFileData.LoggingEndSelect = 0
                         Else
                             LogFileInfo.LogFileData.LoggingEndSelect = 1
                         End If
 
-                    Case "終了日時"
+                    Case TITLE_SET_END_DATETIME
                         If Buff(1) = "" Then
                             Continue For
                         End If
 
                         If LogFileInfo.LogFileData.Logging_DateEnable = True Then
-                            LogFileInfo.LogFileData.LoggingEndDateTime = CDate(DateTime.ParseExact(Buff(1), "yyyy/MM/dd HH:mm:ss", Nothing))
+                            LogFileInfo.LogFileData.LoggingEndDateTime = CDate(DateTime.ParseExact(Buff(1), LOGDATA_DATETIME_FORMAT, Nothing))
                         Else
-                            LogFileInfo.LogFileData.LoggingEndDateTime = CDate(DateTime.ParseExact(Buff(1).Substring(11), "HH:mm:ss", Nothing))
+                            LogFileInfo.LogFileData.LoggingEndDateTime = CDate(DateTime.ParseExact(Buff(1).Substring(11), LOGDATA_TIME_FORMAT, Nothing))
                         End If
 
-                    Case "終了時間"
+                    Case TITLE_SET_END_TIME
                         If Buff(1) = "" Then
                             Continue For
                         End If
@@ -285,21 +285,21 @@ Module modLogDataFile
                         ' A value with no digits makes CInt throw and the load returns 1.
                         LogFileInfo.LogFileData.LoggingTime = CInt(Regex.Replace(Buff(1), "[^0-9]", ""))
 
-                    Case "CO2自動校正機能"
+                    Case TITLE_SET_CO2_ASC
                         If (Buff(1) = "ON") Then
                             LogFileInfo.LogFileData.AscMode = 1
                         Else
                             LogFileInfo.LogFileData.AscMode = 0
                         End If
 
-                    Case "吸引FAN"
+                    Case TITLE_SET_FAN
                         If (Buff(1) = "ON") Then
                             LogFileInfo.LogFileData.FanMode = 1
                         Else
                             LogFileInfo.LogFileData.FanMode = 0
                         End If
 
-                    Case "ロギング時LED"
+                    Case TITLE_SET_LED
 
                         Select Case Buff(1)
                             Case "消灯"

@@ -1,14 +1,10 @@
 Module modRegistry
 
     Public Sub Load_Registry()
-        ' This value must equal the Version string written in Init_Registry, or every start is
-        ' treated as an update and runs Init_Registry again.
-        Const Version As String = "0.01"
-
         ' A matching version only loads. A missing key means first run. Any other value means an
         ' update. Both of the last two rewrite every key before loading.
-        Select Case GetSetting("VALRAVIA", "SYSTEM", "Version", "")
-            Case Version
+        Select Case GetSetting(APP_NAME, "SYSTEM", "Version", "")
+            Case REGISTRY_VERSION
 
             Case ""                                             '初回起動
                 DispMessage_Registry_NewMake()
@@ -41,7 +37,7 @@ Module modRegistry
     ''' are written with their defaults. The password is neither written nor reset here.
     ''' </summary>
     Public Sub Init_Registry()
-        SaveSetting("VALRAVIA", "SYSTEM", "Version", "0.01")
+        SaveSetting(APP_NAME, "SYSTEM", "Version", REGISTRY_VERSION)
 
         Reg_Init_OperatorInfo()
 
@@ -61,7 +57,7 @@ Module modRegistry
     ''' A missing key yields an empty password.
     ''' </summary>
     Public Sub Reg_Load_SystemPassword()
-        SystemPassword = GetSetting("VALRAVIA", "SYSTEM", "Pwd", "")
+        SystemPassword = GetSetting(APP_NAME, "SYSTEM", "Pwd", "")
     End Sub
     Public Sub Reg_Init_OperatorInfo()
         Reg_Load_OperatorInfo()
@@ -71,7 +67,7 @@ Module modRegistry
         With OperatorInfo
             ' The registry returns a string, so the assignment relies on implicit conversion, and
             ' a non-numeric entry raises a conversion error.
-            .OperatorRegCount = GetSetting("VALRAVIA", "SYSTEM", "OperatorRegCount", "0")
+            .OperatorRegCount = GetSetting(APP_NAME, "SYSTEM", "OperatorRegCount", "0")
             .OperatorNames = New Collection
 
             Dim Num As Short
@@ -82,14 +78,14 @@ Module modRegistry
             ' names than the stored count. The next save rewrites the count to match.
             For Num = 1 To .OperatorRegCount
                 KeyName = "Operator" & CStr(Num)
-                KeyBuf = GetSetting("VALRAVIA", "SYSTEM", KeyName, "")
+                KeyBuf = GetSetting(APP_NAME, "SYSTEM", KeyName, "")
 
                 If KeyBuf = "" Then Exit For
 
                 .OperatorNames.Add(KeyBuf)
             Next Num
 
-            .LastOperator = GetSetting("VALRAVIA", "SYSTEM", "LastOperator", "")
+            .LastOperator = GetSetting(APP_NAME, "SYSTEM", "LastOperator", "")
         End With
     End Sub
     Public Sub Reg_Save_OperatorInfo()
@@ -106,11 +102,11 @@ Module modRegistry
             For Num = 1 To CShort(.OperatorNames.Count)
                 KeyName = "Operator" & CStr(Num)
 
-                SaveSetting("VALRAVIA", "SYSTEM", KeyName, CStr(.OperatorNames(Num)))
+                SaveSetting(APP_NAME, "SYSTEM", KeyName, CStr(.OperatorNames(Num)))
             Next Num
 
-            SaveSetting("VALRAVIA", "SYSTEM", "OperatorRegCount", .OperatorRegCount.ToString)
-            SaveSetting("VALRAVIA", "SYSTEM", "LastOperator", .LastOperator.ToString)
+            SaveSetting(APP_NAME, "SYSTEM", "OperatorRegCount", .OperatorRegCount.ToString)
+            SaveSetting(APP_NAME, "SYSTEM", "LastOperator", .LastOperator.ToString)
         End With
     End Sub
     Public Sub Reg_Init_SaveFolder()
@@ -118,10 +114,10 @@ Module modRegistry
         Reg_Save_DataSaveFolder()
     End Sub
     Public Sub Reg_Load_DataSaveFolder()
-        DataSaveFolder = GetSetting("VALRAVIA", "SYSTEM", "DataSaveFolder", "C:\VALRAVIA\Data")
+        DataSaveFolder = GetSetting(APP_NAME, "SYSTEM", "DataSaveFolder", DATA_SAVE_FOLDER)
     End Sub
     Public Sub Reg_Save_DataSaveFolder()
-        SaveSetting("VALRAVIA", "SYSTEM", "DataSaveFolder", DataSaveFolder)
+        SaveSetting(APP_NAME, "SYSTEM", "DataSaveFolder", DataSaveFolder)
     End Sub
     Public Sub Reg_Init_Setup()
         Reg_Load_Setup()
@@ -130,63 +126,63 @@ Module modRegistry
     Public Sub Reg_Load_Setup()    'データ
         ' Every setting is stored as a string and converted on assignment. Saving uses ToString,
         ' so load and save must keep the same key names.
-        SetData.LogInterval = GetSetting("VALRAVIA", "SYSTEM", "LogInterval", "1")
-        SetData.LoggingTimerFlag = GetSetting("VALRAVIA", "SYSTEM", "LoggingTimerFlag", "False")
-        SetData.LoggingDateEnableFlag = GetSetting("VALRAVIA", "SYSTEM", "LoggingDateEnable", "False")
+        SetData.LogInterval = GetSetting(APP_NAME, "SYSTEM", "LogInterval", "1")
+        SetData.LoggingTimerFlag = GetSetting(APP_NAME, "SYSTEM", "LoggingTimerFlag", "False")
+        SetData.LoggingDateEnableFlag = GetSetting(APP_NAME, "SYSTEM", "LoggingDateEnable", "False")
 
         Dim DateString As String
-        DateString = GetSetting("VALRAVIA", "SYSTEM", "LoggingStartDateTime", "20240101000000")
+        DateString = GetSetting(APP_NAME, "SYSTEM", "LoggingStartDateTime", "20240101000000")
         ' The value must be exactly 14 digits in this format, or ParseExact throws. Save writes it
         ' with the same format string, so the two must change together.
         SetData.LoggingStartTime = System.DateTime.ParseExact(DateString, "yyyyMMddHHmmss", Nothing)
 
-        DateString = GetSetting("VALRAVIA", "SYSTEM", "LoggingEndDateTime", "20240101000000")
+        DateString = GetSetting(APP_NAME, "SYSTEM", "LoggingEndDateTime", "20240101000000")
         SetData.LoggingEndTime = System.DateTime.ParseExact(DateString, "yyyyMMddHHmmss", Nothing)
-        SetData.LoggingTime = GetSetting("VALRAVIA", "SYSTEM", "LoggingTime", "1")
-        SetData.LoggingEndSelect = GetSetting("VALRAVIA", "SYSTEM", "LoggingEndSelect", "0")
-        SetData.LedMode = GetSetting("VALRAVIA", "SYSTEM", "LedMode", "1")
-        SetData.AscMode = GetSetting("VALRAVIA", "SYSTEM", "AscMode", "0")
-        SetData.FanMode = GetSetting("VALRAVIA", "SYSTEM", "FanMode", "0")
+        SetData.LoggingTime = GetSetting(APP_NAME, "SYSTEM", "LoggingTime", "1")
+        SetData.LoggingEndSelect = GetSetting(APP_NAME, "SYSTEM", "LoggingEndSelect", "0")
+        SetData.LedMode = GetSetting(APP_NAME, "SYSTEM", "LedMode", "1")
+        SetData.AscMode = GetSetting(APP_NAME, "SYSTEM", "AscMode", "0")
+        SetData.FanMode = GetSetting(APP_NAME, "SYSTEM", "FanMode", "0")
 
         ' Both graph ranges default to 2 when no key exists.
-        SetData.Graph_CoRange = GetSetting("VALRAVIA", "SYSTEM", "Graph_CoRange", "2")
-        SetData.Graph_Co2Range = GetSetting("VALRAVIA", "SYSTEM", "Graph_Co2Range", "2")
+        SetData.Graph_CoRange = GetSetting(APP_NAME, "SYSTEM", "Graph_CoRange", "2")
+        SetData.Graph_Co2Range = GetSetting(APP_NAME, "SYSTEM", "Graph_Co2Range", "2")
     End Sub
     Public Sub Reg_Save_Setup()    'データ
-        SaveSetting("VALRAVIA", "SYSTEM", "LogInterval", SetData.LogInterval.ToString)
-        SaveSetting("VALRAVIA", "SYSTEM", "LoggingTimerFlag", SetData.LoggingTimerFlag.ToString)
-        SaveSetting("VALRAVIA", "SYSTEM", "LoggingDateEnable", SetData.LoggingDateEnableFlag.ToString)
+        SaveSetting(APP_NAME, "SYSTEM", "LogInterval", SetData.LogInterval.ToString)
+        SaveSetting(APP_NAME, "SYSTEM", "LoggingTimerFlag", SetData.LoggingTimerFlag.ToString)
+        SaveSetting(APP_NAME, "SYSTEM", "LoggingDateEnable", SetData.LoggingDateEnableFlag.ToString)
 
-        SaveSetting("VALRAVIA", "SYSTEM", "LoggingStartDateTime", SetData.LoggingStartTime.ToString("yyyyMMddHHmmss"))
-        SaveSetting("VALRAVIA", "SYSTEM", "LoggingEndDateTime", SetData.LoggingEndTime.ToString("yyyyMMddHHmmss"))
+        SaveSetting(APP_NAME, "SYSTEM", "LoggingStartDateTime", SetData.LoggingStartTime.ToString("yyyyMMddHHmmss"))
+        SaveSetting(APP_NAME, "SYSTEM", "LoggingEndDateTime", SetData.LoggingEndTime.ToString("yyyyMMddHHmmss"))
 
-        SaveSetting("VALRAVIA", "SYSTEM", "LoggingTime", SetData.LoggingTime.ToString)
-        SaveSetting("VALRAVIA", "SYSTEM", "LoggingEndSelect", SetData.LoggingEndSelect.ToString)
-        SaveSetting("VALRAVIA", "SYSTEM", "LedMode", SetData.LedMode.ToString)
-        SaveSetting("VALRAVIA", "SYSTEM", "AscMode", SetData.AscMode.ToString)
-        SaveSetting("VALRAVIA", "SYSTEM", "FanMode", SetData.FanMode.ToString)
+        SaveSetting(APP_NAME, "SYSTEM", "LoggingTime", SetData.LoggingTime.ToString)
+        SaveSetting(APP_NAME, "SYSTEM", "LoggingEndSelect", SetData.LoggingEndSelect.ToString)
+        SaveSetting(APP_NAME, "SYSTEM", "LedMode", SetData.LedMode.ToString)
+        SaveSetting(APP_NAME, "SYSTEM", "AscMode", SetData.AscMode.ToString)
+        SaveSetting(APP_NAME, "SYSTEM", "FanMode", SetData.FanMode.ToString)
 
-        SaveSetting("VALRAVIA", "SYSTEM", "Graph_CoRange", SetData.Graph_CoRange.ToString)
-        SaveSetting("VALRAVIA", "SYSTEM", "Graph_Co2Range", SetData.Graph_Co2Range.ToString)
+        SaveSetting(APP_NAME, "SYSTEM", "Graph_CoRange", SetData.Graph_CoRange.ToString)
+        SaveSetting(APP_NAME, "SYSTEM", "Graph_Co2Range", SetData.Graph_Co2Range.ToString)
     End Sub
     Public Sub Reg_Init_StdTemp()
         Reg_Load_StdTemp()
         Reg_Save_StdTemp()
     End Sub
     Public Sub Reg_Load_StdTemp()
-        For i As Short = 1 To 6
+        For i As Short = 1 To MAX_POINT_TEMP
             Dim KeyName As String = "StdTemp" & i.ToString
 
             ' The default is the value already in memory, so a missing key keeps whatever
             ' StdTemp(i) held. Indexes run from 1 to 6 here and in the save routine.
-            SetData.StdTemp(i) = GetSetting("VALRAVIA", "SYSTEM", KeyName, SetData.StdTemp(i).ToString)
+            SetData.StdTemp(i) = GetSetting(APP_NAME, "SYSTEM", KeyName, SetData.StdTemp(i).ToString)
         Next
     End Sub
     Public Sub Reg_Save_StdTemp()
-        For i As Short = 1 To 6
+        For i As Short = 1 To MAX_POINT_TEMP
             Dim KeyName As String = "StdTemp" & i.ToString
 
-            SaveSetting("VALRAVIA", "SYSTEM", KeyName, SetData.StdTemp(i).ToString)
+            SaveSetting(APP_NAME, "SYSTEM", KeyName, SetData.StdTemp(i).ToString)
         Next
     End Sub
     Public Sub Reg_Init_TempLineType()
@@ -198,12 +194,12 @@ Module modRegistry
         ' "Humi_LineType". Renaming either key loses the stored value.
         Const KeyName As String = "LineType"
 
-        SetData.Temp_LineType = GetSetting("VALRAVIA", "SYSTEM", KeyName, "0")
+        SetData.Temp_LineType = GetSetting(APP_NAME, "SYSTEM", KeyName, "0")
     End Sub
     Public Sub Reg_Save_Temp_LineType()
         Const KeyName As String = "LineType"
 
-        SaveSetting("VALRAVIA", "SYSTEM", KeyName, SetData.Temp_LineType.ToString)
+        SaveSetting(APP_NAME, "SYSTEM", KeyName, SetData.Temp_LineType.ToString)
     End Sub
     Public Sub Reg_Init_TempSampleTime()
         Reg_Load_TempSampleTime()
@@ -212,30 +208,30 @@ Module modRegistry
     Public Sub Reg_Load_TempSampleTime()
         Const KeyName As String = "TempSampleTime"
 
-        SetData.Temp_SampleTime = GetSetting("VALRAVIA", "SYSTEM", KeyName, "10")
+        SetData.Temp_SampleTime = GetSetting(APP_NAME, "SYSTEM", KeyName, "10")
     End Sub
     Public Sub Reg_Save_TempSampleTime()
         Const KeyName As String = "TempSampleTime"
 
-        SaveSetting("VALRAVIA", "SYSTEM", KeyName, SetData.Temp_SampleTime.ToString)
+        SaveSetting(APP_NAME, "SYSTEM", KeyName, SetData.Temp_SampleTime.ToString)
     End Sub
     Public Sub Reg_Init_StdHumi()
         Reg_Load_StdHumi()
         Reg_Save_StdHumi()
     End Sub
     Public Sub Reg_Load_StdHumi()
-        For i As Short = 1 To 6
+        For i As Short = 1 To MAX_POINT_HUMI
             Dim KeyName As String = "StdHumi" & i.ToString
 
             ' As with StdTemp, a missing key keeps the in-memory value for indexes 1 to 6.
-            SetData.StdHumi(i) = GetSetting("VALRAVIA", "SYSTEM", KeyName, SetData.StdHumi(i).ToString)
+            SetData.StdHumi(i) = GetSetting(APP_NAME, "SYSTEM", KeyName, SetData.StdHumi(i).ToString)
         Next
     End Sub
     Public Sub Reg_Save_StdHumi()
-        For i As Short = 1 To 6
+        For i As Short = 1 To MAX_POINT_HUMI
             Dim KeyName As String = "StdHumi" & i.ToString
 
-            SaveSetting("VALRAVIA", "SYSTEM", KeyName, SetData.StdHumi(i).ToString)
+            SaveSetting(APP_NAME, "SYSTEM", KeyName, SetData.StdHumi(i).ToString)
         Next
     End Sub
     Public Sub Reg_Init_HumiLineType()
@@ -245,12 +241,12 @@ Module modRegistry
     Public Sub Reg_Load_Humi_LineType()
         Const KeyName As String = "Humi_LineType"
 
-        SetData.Humi_LineType = GetSetting("VALRAVIA", "SYSTEM", KeyName, "0")
+        SetData.Humi_LineType = GetSetting(APP_NAME, "SYSTEM", KeyName, "0")
     End Sub
     Public Sub Reg_Save_Humi_LineType()
         Const KeyName As String = "Humi_LineType"
 
-        SaveSetting("VALRAVIA", "SYSTEM", KeyName, SetData.Humi_LineType.ToString)
+        SaveSetting(APP_NAME, "SYSTEM", KeyName, SetData.Humi_LineType.ToString)
     End Sub
     Public Sub Reg_Init_HumiSampleTime()
         Reg_Load_HumiSampleTime()
@@ -259,12 +255,12 @@ Module modRegistry
     Public Sub Reg_Load_HumiSampleTime()
         Const KeyName As String = "HumiSampleTime"
 
-        SetData.Humi_SampleTime = GetSetting("VALRAVIA", "SYSTEM", KeyName, "10")
+        SetData.Humi_SampleTime = GetSetting(APP_NAME, "SYSTEM", KeyName, "10")
     End Sub
     Public Sub Reg_Save_HumiSampleTime()
         Const KeyName As String = "HumiSampleTime"
 
-        SaveSetting("VALRAVIA", "SYSTEM", KeyName, SetData.Humi_SampleTime.ToString)
+        SaveSetting(APP_NAME, "SYSTEM", KeyName, SetData.Humi_SampleTime.ToString)
     End Sub
     Public Sub Reg_Init_CoCo2StdGas()
         Reg_Load_CoCo2StdGas()
@@ -272,12 +268,12 @@ Module modRegistry
     End Sub
     Public Sub Reg_Load_CoCo2StdGas()
         ' A missing key keeps the current in-memory gas value, not a fixed default.
-        SetData.CoStdGas = GetSetting("VALRAVIA", "SYSTEM", "CoStdGas", SetData.CoStdGas.ToString)
-        SetData.Co2StdGas = GetSetting("VALRAVIA", "SYSTEM", "Co2StdGas", SetData.Co2StdGas.ToString)
+        SetData.CoStdGas = GetSetting(APP_NAME, "SYSTEM", "CoStdGas", SetData.CoStdGas.ToString)
+        SetData.Co2StdGas = GetSetting(APP_NAME, "SYSTEM", "Co2StdGas", SetData.Co2StdGas.ToString)
     End Sub
     Public Sub Reg_Save_CoCo2StdGas()
-        SaveSetting("VALRAVIA", "SYSTEM", "CoStdGas", SetData.CoStdGas.ToString)
-        SaveSetting("VALRAVIA", "SYSTEM", "Co2StdGas", SetData.Co2StdGas.ToString)
+        SaveSetting(APP_NAME, "SYSTEM", "CoStdGas", SetData.CoStdGas.ToString)
+        SaveSetting(APP_NAME, "SYSTEM", "Co2StdGas", SetData.Co2StdGas.ToString)
     End Sub
 
 End Module
