@@ -1,5 +1,3 @@
-Imports System.IO
-
 ''' <summary>
 ''' Load overwrites every label text from the assembly metadata, so the texts set in the designer
 ''' never appear at runtime.
@@ -11,14 +9,6 @@ Public NotInheritable Class FrmAbout
 
         'フォームのタイトルの設定
         Me.Text = "バージョン情報"
-
-        'ファイルのバージョン情報の格納
-        Dim sTitle As String
-        If My.Application.Info.Title <> "" Then
-            sTitle = My.Application.Info.Title
-        Else
-            sTitle = Path.GetFileNameWithoutExtension(My.Application.Info.AssemblyName)
-        End If
 
         '製品名
         lblProductName.Text = My.Application.Info.ProductName

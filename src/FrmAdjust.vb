@@ -49,7 +49,6 @@ Public Class FrmAdjust
 
         myFormLoadFlag = True
         mySampleStatus = EnumSampleStatus.mcSAMPLE_NONE
-        myFormLoadFlag = True
     End Sub
 
     Private Sub FrmAdjust_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown

@@ -72,7 +72,6 @@ Public Class FrmCal_Humi
 
         mySampleStatus = EnumSampleStatus.mcSAMPLE_NONE
 
-        myFormLoadFlag = True
         myCalHumiFlag = False
 
         Humi_EditEnable = False
@@ -83,7 +82,6 @@ Public Class FrmCal_Humi
 
         'Deviceサンプリングレイアウト設定
         Dim currentLocation As Integer
-        Dim labelLocation As Integer
         Dim padding As Integer
         Dim lblPointNoDim As Size
         Dim ctrlDim As Size

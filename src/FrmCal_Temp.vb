@@ -86,7 +86,6 @@ Public Class FrmCal_Temp
 
         mySampleStatus = EnumSampleStatus.mcSAMPLE_NONE
 
-        myFormLoadFlag = True
 
         myCalTempFlag = False
         Temp_EditEnable = False
@@ -125,7 +124,7 @@ Public Class FrmCal_Temp
             TxtStdTemp(ii).Size = lbl_std_temp_size
             TxtStdTemp(ii).BorderStyle = BorderStyle.Fixed3D
             ' The tab order is reference boxes 1 to 6, then temperature boxes 7 to 12.
-            TxtStdTemp(ii).TabIndex = CInt(ii)
+            TxtStdTemp(ii).TabIndex = ii
             TxtStdTemp(ii).Text = ""
             TxtStdTemp(ii).TextAlign = HorizontalAlignment.Right
             ' Enabled は初期状態では True (コード設定も可能)

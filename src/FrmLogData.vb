@@ -107,7 +107,6 @@ Public Class FrmLogData
             .FileName = System.IO.Path.GetFileName(FilePath)
             .MeasureLocation = txtMeasureLocation.Text
             .Person = txtPerson.Text
-            ReDim .Comment(txtComment.Lines.Length)
             ' Comment holds one element per text line, so an empty box gives an empty array.
             .Comment = txtComment.Lines
 

@@ -4,26 +4,22 @@ Public Class FrmLogSetting
 
     Private Sub FrmLogSetting_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        Dim setting As ClsSetData = SetData
+        UdLogInterval.Value = SetData.LogInterval
+        OptTimerLogging.Checked = SetData.LoggingTimerFlag
 
-        UdLogInterval.Value = setting.LogInterval
-        OptTimerLogging.Checked = setting.LoggingTimerFlag
+        ChkDateEnable.Checked = SetData.LoggingDateEnableFlag
 
-        ChkDateEnable.Checked = setting.LoggingDateEnableFlag
-
-        If Not setting.LoggingDateEnableFlag Then
+        If Not SetData.LoggingDateEnableFlag Then
             ' Without a date, only the time of day is kept, moved onto today.
-            setting.LoggingStartTime = New Date(Now.Year, Now.Month, Now.Day, setting.LoggingStartTime.Hour, setting.LoggingStartTime.Minute, setting.LoggingStartTime.Second)
-            setting.LoggingEndTime = New Date(Now.Year, Now.Month, Now.Day, setting.LoggingEndTime.Hour, setting.LoggingEndTime.Minute, setting.LoggingEndTime.Second)
+            SetData.LoggingStartTime = New Date(Now.Year, Now.Month, Now.Day, SetData.LoggingStartTime.Hour, SetData.LoggingStartTime.Minute, SetData.LoggingStartTime.Second)
+            SetData.LoggingEndTime = New Date(Now.Year, Now.Month, Now.Day, SetData.LoggingEndTime.Hour, SetData.LoggingEndTime.Minute, SetData.LoggingEndTime.Second)
         End If
 
-        DateTimePicker_StartTime.Value = setting.LoggingStartTime
+        DateTimePicker_StartTime.Value = SetData.LoggingStartTime
         ' Any nonzero stored value selects the duration option.
-        OptLogTime.Checked = (setting.LoggingEndSelect <> 0)
-        DateTimePicker_EndTime.Value = setting.LoggingEndTime
-        UdLogTime.Value = setting.LoggingTime
-
-        setting = Nothing
+        OptLogTime.Checked = (SetData.LoggingEndSelect <> 0)
+        DateTimePicker_EndTime.Value = SetData.LoggingEndTime
+        UdLogTime.Value = SetData.LoggingTime
 
         DateTime_CustomFormat_Change(ChkDateEnable.Checked)
 
@@ -264,7 +260,7 @@ SkipSetting:
     End Sub
 
     Private Sub DateTime_CustomFormat_Change(chk As Boolean)
-        If ChkDateEnable.Checked Then
+        If chk Then
             DateTimePicker_StartTime.CustomFormat = "  yyyy/MM/dd HH:mm:ss"
             DateTimePicker_EndTime.CustomFormat = "  yyyy/MM/dd HH:mm:ss"
         Else

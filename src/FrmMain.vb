@@ -768,10 +768,6 @@ COMM_END:
             'ファイル番号取得
             LogFileSelect = DgvLogFile.CurrentCell.RowIndex + 1
 
-            'ログファイル情報
-            With DeviceInfo.LogFileInfo(LogFileSelect)
-            End With
-
             'ログファイル情報更新
             LogFileInfo = DeviceInfo.LogFileInfo(LogFileSelect)
 
@@ -805,7 +801,7 @@ COMM_END:
         LblVersion.Text = DeviceInfo.Version
         If DeviceInfo.Version <> "" Then
             '秒単位
-            LblLogInterval.Text = (DeviceInfo.LogInterval).ToString
+            LblLogInterval.Text = DeviceInfo.LogInterval.ToString
 
             If DeviceInfo.LoggingTimerFlag = False Then
                 LblLogMode.Text = "手動ロギング"

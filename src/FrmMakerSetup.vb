@@ -53,7 +53,6 @@ Public Class FrmMakerSetup
 
     Private Sub BtnBack_Click(sender As Object, e As EventArgs) Handles BtnBack.Click
         Me.Close()
-        Exit Sub
     End Sub
 #End Region
 End Class

@@ -1,5 +1,3 @@
-Imports System.Runtime.Remoting
-
 Module UsbModule
 
     ''' <summary>
@@ -70,7 +68,6 @@ Module UsbModule
     Private FT_Result As FTD2XX.FT_RESULT_t
 
     Public Function Usb_GetDeviceCount() As FTD2XX.FT_RESULT_t
-        Dim ls_GetString As String
         Dim lw_DevCount As Integer
         Dim ls_Dum As String
 
@@ -122,10 +119,6 @@ Module UsbModule
     End Function
 
     Public Function Usb_DeviceOpen(ByVal mode As EnumUSB_OPENTYPE, ByVal index As Integer) As Integer
-        Dim lui_Index As Integer
-        Dim li_Bytes As Integer
-        Dim Flag As Boolean
-
         Select Case mode
             Case EnumUSB_OPENTYPE.USB_OPEN_INDEX
                 FT_Result = Usb.DeviceOpenByIndex(index)
@@ -153,10 +146,6 @@ Module UsbModule
     End Function
 
     Public Function Usb_DeviceOpen(ByVal mode As EnumUSB_OPENTYPE, ByVal name As String) As Integer
-        Dim lui_Index As Integer
-        Dim li_Bytes As Integer
-        Dim Flag As Boolean
-
         Select Case mode
             Case EnumUSB_OPENTYPE.USB_OPEN_INDEX
                 FT_Result = FTD2XX.FT_RESULT_t.FT_INVALID_PARAMETER

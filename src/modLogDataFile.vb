@@ -212,7 +212,7 @@ Module modLogDataFile
                         Next
 
                     Case TITLE_START_DATETIME
-                        LogFileInfo.LogFileData.StartDateTime = CDate(DateTime.Parse(Buff(1), Cal, System.Globalization.DateTimeStyles.AssumeLocal))
+                        LogFileInfo.LogFileData.StartDateTime = DateTime.Parse(Buff(1), Cal, System.Globalization.DateTimeStyles.AssumeLocal)
 
                         ' Truncated to the hour: 10:37:12 becomes 10:00:00.
                         LogFileInfo.LogFileData.GraphStartDateTime = _
@@ -220,7 +220,7 @@ Module modLogDataFile
                             LogFileInfo.LogFileData.StartDateTime.Day, LogFileInfo.LogFileData.StartDateTime.Hour, 0, 0)
 
                     Case TITLE_END_DATETIME
-                        LogFileInfo.LogFileData.EndDateTime = CDate(DateTime.Parse(Buff(1), Cal, System.Globalization.DateTimeStyles.AssumeLocal))
+                        LogFileInfo.LogFileData.EndDateTime = DateTime.Parse(Buff(1), Cal, System.Globalization.DateTimeStyles.AssumeLocal)
 
                     Case TITLE_LOG_INTERVAL
                         LogFileInfo.LogFileData.LogInterval = CInt(Buff(1))
@@ -253,10 +253,10 @@ Module modLogDataFile
                         End If
 
                         If LogFileInfo.LogFileData.Logging_DateEnable = True Then
-                            LogFileInfo.LogFileData.LoggingStartDateTime = CDate(DateTime.ParseExact(Buff(1), LOGDATA_DATETIME_FORMAT, Nothing))
+                            LogFileInfo.LogFileData.LoggingStartDateTime = DateTime.ParseExact(Buff(1), LOGDATA_DATETIME_FORMAT, Nothing)
                         Else
                             ' Only the time is parsed, so the date part becomes the current date.
-                            LogFileInfo.LogFileData.LoggingStartDateTime = CDate(DateTime.ParseExact(Buff(1).Substring(11), LOGDATA_TIME_FORMAT, Nothing))
+                            LogFileInfo.LogFileData.LoggingStartDateTime = DateTime.ParseExact(Buff(1).Substring(11), LOGDATA_TIME_FORMAT, Nothing)
                         End If
 
                     Case TITLE_SET_LOG_END_SELECT
@@ -272,9 +272,9 @@ Module modLogDataFile
                         End If
 
                         If LogFileInfo.LogFileData.Logging_DateEnable = True Then
-                            LogFileInfo.LogFileData.LoggingEndDateTime = CDate(DateTime.ParseExact(Buff(1), LOGDATA_DATETIME_FORMAT, Nothing))
+                            LogFileInfo.LogFileData.LoggingEndDateTime = DateTime.ParseExact(Buff(1), LOGDATA_DATETIME_FORMAT, Nothing)
                         Else
-                            LogFileInfo.LogFileData.LoggingEndDateTime = CDate(DateTime.ParseExact(Buff(1).Substring(11), LOGDATA_TIME_FORMAT, Nothing))
+                            LogFileInfo.LogFileData.LoggingEndDateTime = DateTime.ParseExact(Buff(1).Substring(11), LOGDATA_TIME_FORMAT, Nothing)
                         End If
 
                     Case TITLE_SET_END_TIME
