@@ -922,7 +922,7 @@ FuncEnd:
 
         Dim tmpHumi As Single
         Dim commStatus As EnumCOMM_RESPONSE
-        Dim porcTotal As Single
+        Dim sum As Single
 
         ' False is returned only on a communication failure. A user stop still returns True, and
         ' the caller tells STOP from FINISH by mySampleStatus.
@@ -1026,13 +1026,13 @@ FuncEnd:
             Case Else
                 mySampleFinishFlag(Index) = True
                 LblPointNo(Index).BackColor = Color.LightGreen
-                porcTotal = 0
+                sum = 0
                 ' Readings are stored from index 1, so the average covers myHumi(1) to
                 ' myHumi(myMeasureCount).
                 For i = 1 To myMeasureCount
-                    porcTotal += myHumi(i)
+                    sum += myHumi(i)
                 Next
-                Humi_Ave(Index) = porcTotal / myMeasureCount
+                Humi_Ave(Index) = sum / myMeasureCount
                 TxtHumi(Index).Text = Humi_Ave(Index).ToString(HUMI_FORMAT)
                 mySampleStatus = EnumSampleStatus.mcSAMPLE_FINISH
                 Call MyDispMessage(EnumMSGID.MSGID_FINISH_SAMPLE)

@@ -98,7 +98,7 @@ Module modConst
     Public Const LIMIT_PERSON_LENGTH As Integer = 46
 
     '備考文字数制限
-    Public Const LIMIT_COMMECT_LENGTH As Integer = 400
+    Public Const LIMIT_COMMENT_LENGTH As Integer = 400
 
     'Printタイトル
     Public Const PRINT_TITLE_FILENAME As String = "ファイル名　　　："

@@ -111,14 +111,14 @@ Module modConvert
         If val.Length Mod 2 Then
             val = "0" + val
         End If
-        Dim strTmp(val.Length / 2 - 1) As Byte
+        Dim bytes(val.Length / 2 - 1) As Byte
         For Index = 0 To val.Length / 2 - 1
             ' Bytes stay in string order, the reverse of GetHexString, so
             ' GetByteString(GetHexString(1S)) gives {&H00, &H01}. A pair that is not hex makes
             ' CByte throw.
-            strTmp(Index) = CByte("&h" & val.Substring((Index * 2), 2))
+            bytes(Index) = CByte("&h" & val.Substring((Index * 2), 2))
         Next
-        Return strTmp
+        Return bytes
     End Function
 
     '/* 名前 */LenB

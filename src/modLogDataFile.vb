@@ -152,7 +152,6 @@ Module modLogDataFile
 
         Dim Buff As String()
         Dim Count As Integer
-        Dim AmNum As Integer
         Dim FF As Integer
         Dim LoadedDataCount As Integer
         Dim Cal As New CultureInfo("ja-JP")
@@ -224,7 +223,6 @@ Module modLogDataFile
 
                     Case TITLE_LOG_INTERVAL
                         LogFileInfo.LogFileData.LogInterval = CInt(Buff(1))
-                        AmNum = CInt(Buff(1))
 
                     Case TITLE_LOG_DATA_COUNT
                         LogFileInfo.LogFileData.LogDataCount = CLng(Buff(1))

@@ -119,7 +119,7 @@ Module modUserType
 
     End Structure
 
-    'Co2補正係数
+    '温度補正係数
     Public Structure TempCoefs_t
         ''' <summary>
         ''' Short holds whole-degree setpoints; the edit range is -20 to 100.
