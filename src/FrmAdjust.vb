@@ -661,7 +661,6 @@ Public Class FrmAdjust
 
         With OperatorInfo
             If CboOperatorName.Items.Count > 0 Then
-                .OperatorNames = Nothing
                 .OperatorNames = New Collection
                 For Index = 0 To CboOperatorName.Items.Count - 1
                     If Trim(CboOperatorName.Items.Item(Index).ToString) <> "" Then

@@ -1119,7 +1119,6 @@ FuncEnd:
             ' An empty combo leaves the stored operator list as it was. Otherwise the list is
             ' rebuilt without blank names.
             If CboOperatorName.Items.Count > 0 Then
-                .OperatorNames = Nothing
                 .OperatorNames = New Collection
                 For i = 0 To CboOperatorName.Items.Count - 1
                     If Trim(CboOperatorName.Items.Item(i).ToString) <> "" Then

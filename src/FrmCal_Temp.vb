@@ -590,8 +590,7 @@ Public Class FrmCal_Temp
 
             ' When two neighbouring readings are equal, the slope is undefined, so that segment
             ' keeps the identity values set just above.
-            If (buf_std) = 0 Then
-            Else
+            If buf_std <> 0 Then
                 ' The last used segment always ends at 100, and each inner segment ends at the
                 ' next measured reading. With 3 points, segment 1 ends at Temp_Ave(2) and segment
                 ' 2 ends at 100.
@@ -1300,12 +1299,10 @@ Public Class FrmCal_Temp
             ' The stored list is rebuilt without blank names only when the combo box has items.
             ' Otherwise, the existing names are kept.
             If CboOperatorName.Items.Count > 0 Then
-                .OperatorNames = Nothing
                 .OperatorNames = New Collection()
 
                 For ii = 0 To CboOperatorName.Items.Count - 1
-                    If Trim(CboOperatorName.Items(ii).ToString) = "" Then
-                    Else
+                    If Trim(CboOperatorName.Items(ii).ToString) <> "" Then
                         .OperatorNames.Add(CboOperatorName.Items.Item(ii))
                     End If
                 Next

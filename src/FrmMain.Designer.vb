@@ -47,7 +47,7 @@ Partial Class FrmMain
         Me.LblLogFileCount = New System.Windows.Forms.Label()
         Me.LblLogFileCountTitle = New System.Windows.Forms.Label()
         Me.LblVersion = New System.Windows.Forms.Label()
-        Me.LblFp1VersionTitle = New System.Windows.Forms.Label()
+        Me.LblDeviceVersionTitle = New System.Windows.Forms.Label()
         Me.DgvLogFile = New System.Windows.Forms.DataGridView()
         Me.ColNo = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.ColStartDateTime = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -115,7 +115,7 @@ Partial Class FrmMain
         Me.GrpDeviceInfo.Controls.Add(Me.LblLogFileCount)
         Me.GrpDeviceInfo.Controls.Add(Me.LblLogFileCountTitle)
         Me.GrpDeviceInfo.Controls.Add(Me.LblVersion)
-        Me.GrpDeviceInfo.Controls.Add(Me.LblFp1VersionTitle)
+        Me.GrpDeviceInfo.Controls.Add(Me.LblDeviceVersionTitle)
         Me.GrpDeviceInfo.Controls.Add(Me.DgvLogFile)
         Me.GrpDeviceInfo.Location = New System.Drawing.Point(12, 12)
         Me.GrpDeviceInfo.Name = "GrpDeviceInfo"
@@ -287,14 +287,14 @@ Partial Class FrmMain
         Me.LblVersion.TabIndex = 6
         Me.LblVersion.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'LblFp1VersionTitle
+        'LblDeviceVersionTitle
         '
-        Me.LblFp1VersionTitle.AutoSize = True
-        Me.LblFp1VersionTitle.Location = New System.Drawing.Point(6, 25)
-        Me.LblFp1VersionTitle.Name = "LblFp1VersionTitle"
-        Me.LblFp1VersionTitle.Size = New System.Drawing.Size(50, 12)
-        Me.LblFp1VersionTitle.TabIndex = 5
-        Me.LblFp1VersionTitle.Text = "バージョン"
+        Me.LblDeviceVersionTitle.AutoSize = True
+        Me.LblDeviceVersionTitle.Location = New System.Drawing.Point(6, 25)
+        Me.LblDeviceVersionTitle.Name = "LblDeviceVersionTitle"
+        Me.LblDeviceVersionTitle.Size = New System.Drawing.Size(50, 12)
+        Me.LblDeviceVersionTitle.TabIndex = 5
+        Me.LblDeviceVersionTitle.Text = "バージョン"
         '
         'DgvLogFile
         '
@@ -790,7 +790,7 @@ Partial Class FrmMain
     Friend WithEvents TmrCommTimeout As Timer
     Friend WithEvents BtnVersion As Button
     Friend WithEvents LblVersion As Label
-    Friend WithEvents LblFp1VersionTitle As Label
+    Friend WithEvents LblDeviceVersionTitle As Label
     Friend WithEvents LblVersionTitle As Label
     Friend WithEvents LblLogFileCount As Label
     Friend WithEvents LblLogFileCountTitle As Label

@@ -178,8 +178,8 @@ Module modLogDataFile
 
             Buff = strReadBuff(0).Split(CChar(","))
 
-            ' Parsed as (Buff(0) = APP_NAME) = False. A missing signature returns -1, not 1.
-            If Buff(0) = APP_NAME = False Then
+            ' A missing signature returns -1, not 1.
+            If Buff(0) <> APP_NAME Then
                 Get_LogData = -1
                 Exit Function
             End If
@@ -312,7 +312,7 @@ Module modLogDataFile
                     Case Else
                         If Buff.Length = 7 Then
 
-                            If Buff(0) = "No." = False Then
+                            If Buff(0) <> "No." Then
 
                                 MeasureData(LoadedDataCount).MeasureDateTime = Date.Parse(Buff(1))
 
