@@ -103,6 +103,8 @@ Public Class GraphTests
     ''' Presses the preview's print button, confirms the printer dialog, and closes the preview.
     ''' </summary>
     Private Shared Sub PrintFromPreview(preview As Form)
+        ' the preview draws its pages at its first paint, which a loaded machine may not have reached
+        DirectCast(preview, PrintPreviewDialog).PrintPreviewControl.Refresh()
         Dim bar = preview.Controls.OfType(Of ToolBar)().Single()
         TestEnv.Answering(Sub() GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bar, {New ToolBarButtonClickEventArgs(bar.Buttons(0))}),
                           onDialog:=Sub(d) d.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick())
