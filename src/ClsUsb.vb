@@ -65,8 +65,7 @@ Friend Class ClsUsb
 			Return CInt(FT_Result)
 		End If
 
-		' Flag 1 opens by serial number. DeviceOpenByDescription passes 2 to open by description.
-		FT_Result = FTD2XX.FT_OpenBySerialNumber(strSerialNo, 1, myHandle)
+		FT_Result = FTD2XX.FT_OpenBySerialNumber(strSerialNo, UsbModule.EnumUSB_OPENTYPE.USB_OPEN_SERIALNO, myHandle)
 		
 		If FT_Result = FTD2XX.FT_RESULT_t.FT_OK Then
 			myDeviceOpenFlag = True
@@ -83,7 +82,7 @@ Friend Class ClsUsb
 			Return CInt(FT_Result)
 		End If
 		
-		FT_Result = FTD2XX.FT_OpenByDescription(strDescription, 2, myHandle)
+		FT_Result = FTD2XX.FT_OpenByDescription(strDescription, UsbModule.EnumUSB_OPENTYPE.USB_OPEN_DESCRIPTION, myHandle)
 		
 		If FT_Result = FTD2XX.FT_RESULT_t.FT_OK Then
 			myDeviceOpenFlag = True

@@ -1,6 +1,5 @@
 Imports System
 Imports System.Windows.Forms
-Imports System.Windows.Forms.DataVisualization.Charting
 
 Imports VALRAVIA.modUserType
 Imports VALRAVIA.modData

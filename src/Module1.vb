@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-
 Module Module1
 
     Public TimerIntervalCount As Short      'Test用

@@ -1,8 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports VB = Microsoft.VisualBasic
-
 ''' <summary>
 ''' Each function shows one fixed Japanese message box and returns the button that was pressed. None
 ''' of them changes program state, so the caller decides what happens based on the returned
@@ -134,16 +132,15 @@ Module modDispMessage
 		Dim message As String
 		
 		caption = "温度補正係数設定"
-		' Chr(13) & Chr(10) is the same CR LF pair as vbCrLf, so the label starts after one blank
-		' line.
-		message = "温度補正係数を設定しました。" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "設定結果："
+		' The label starts after one blank line.
+		message = "温度補正係数を設定しました。" & vbCrLf & vbCrLf & "設定結果："
 		' result is only read here, never written back. Only 0 (NG) and 1 (OK) add text; any other
 		' value leaves the message ending at the "設定結果：" label.
 		Select Case result
 			Case 0
-				message = message & "NG" & Chr(13) & Chr(10)
+				message = message & "NG" & vbCrLf
 			Case 1
-				message = message & "OK" & Chr(13) & Chr(10)
+				message = message & "OK" & vbCrLf
 		End Select
 		DispMessage_Finish_TempCoefsSet = MsgBox(message, MsgBoxStyle.Information + MsgBoxStyle.OkOnly + MsgBoxStyle.DefaultButton1, caption)
 		
@@ -154,14 +151,14 @@ Module modDispMessage
 		Dim message As String
 		
 		caption = "湿度補正係数設定"
-		message = "湿度補正係数を設定しました。" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "設定結果："
+		message = "湿度補正係数を設定しました。" & vbCrLf & vbCrLf & "設定結果："
 		' Same rule as the temperature version: values other than 0 and 1 append nothing after the
 		' label.
 		Select Case result
 			Case 0
-				message = message & "NG" & Chr(13) & Chr(10)
+				message = message & "NG" & vbCrLf
 			Case 1
-				message = message & "OK" & Chr(13) & Chr(10)
+				message = message & "OK" & vbCrLf
 		End Select
 		DispMessage_Finish_HumiCoefsSet = MsgBox(message, MsgBoxStyle.Information + MsgBoxStyle.OkOnly + MsgBoxStyle.DefaultButton1, caption)
 		
@@ -243,13 +240,13 @@ Module modDispMessage
 		Dim message As String
 		
 		caption = "CO補正値初期化"
-		message = "CO補正値を初期化しました。" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "設定結果："
+		message = "CO補正値を初期化しました。" & vbCrLf & vbCrLf & "設定結果："
 		' Values other than 0 and 1 leave the result line empty.
 		Select Case result
 			Case 0
-				message = message & "NG" & Chr(13) & Chr(10)
+				message = message & "NG" & vbCrLf
 			Case 1
-				message = message & "OK" & Chr(13) & Chr(10)
+				message = message & "OK" & vbCrLf
 		End Select
 		DispMessage_Finish_CoSpan_Init = MsgBox(message, MsgBoxStyle.Information + MsgBoxStyle.OkOnly + MsgBoxStyle.DefaultButton1, caption)
 		
@@ -260,13 +257,13 @@ Module modDispMessage
 		Dim message As String
 		
 		caption = "基準ガス濃度設定"
-		message = "基準ガス濃度を設定しました。" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "設定結果："
+		message = "基準ガス濃度を設定しました。" & vbCrLf & vbCrLf & "設定結果："
 		' Values other than 0 and 1 leave the result line empty.
 		Select Case result
 			Case 0
-				message = message & "NG" & Chr(13) & Chr(10)
+				message = message & "NG" & vbCrLf
 			Case 1
-				message = message & "OK" & Chr(13) & Chr(10)
+				message = message & "OK" & vbCrLf
 		End Select
 		DispMessage_Finish_Co2StdGasSet = MsgBox(message, MsgBoxStyle.Information + MsgBoxStyle.OkOnly + MsgBoxStyle.DefaultButton1, caption)
 		
