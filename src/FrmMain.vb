@@ -106,8 +106,8 @@ Public Class FrmMain
     End Sub
     Private Sub BtnFileManage_Click(sender As Object, e As EventArgs) Handles BtnFileManage.Click
         'ファイル管理 表示
-        FrmFilemanage.ShowDialog()
-        FrmFilemanage.Dispose()
+        FrmFileManage.ShowDialog()
+        FrmFileManage.Dispose()
     End Sub
     Private Sub BtnAdjust_Click(sender As Object, e As EventArgs) Handles BtnAdjust.Click
         '補正　表示

@@ -185,7 +185,7 @@ Public Class DeviceTests
         Dim listed As New List(Of String)
         Dim shown = Click(main.BtnFileManage, "Yes",
                           Sub(f)
-                              Dim m = DirectCast(f, FrmFilemanage)
+                              Dim m = DirectCast(f, FrmFileManage)
                               listed.AddRange(m.lstDataFile.Items.Cast(Of String))
                               m.lstDataFile.SelectedIndex = 0
                               details = {m.lblStartDateTime.Text, m.lblMeasureLocation.Text, m.lblComment.Text}

@@ -143,11 +143,11 @@ Public Class GraphTests
     End Sub
 
     ''' <summary>Opens file management with the saved file selected.</summary>
-    Private Sub WithFile(use As Action(Of FrmFilemanage), Optional onDialog As Action(Of Form) = Nothing)
+    Private Sub WithFile(use As Action(Of FrmFileManage), Optional onDialog As Action(Of Form) = Nothing)
         TestEnv.Answering(Sub() main.BtnFileManage.PerformClick(), "Yes",
                           Sub(f)
-                              If TypeOf f Is FrmFilemanage Then
-                                  Dim m = DirectCast(f, FrmFilemanage)
+                              If TypeOf f Is FrmFileManage Then
+                                  Dim m = DirectCast(f, FrmFileManage)
                                   m.lstDataFile.SelectedIndex = 0
                                   use(m)
                                   m.BtnReturn.PerformClick()
@@ -164,7 +164,7 @@ Public Class GraphTests
         Dim enabled As New List(Of String)
         Dim shown = TestEnv.Answering(Sub() main.BtnFileManage.PerformClick(), "Yes",
                                       Sub(f)
-                                          Dim m = DirectCast(f, FrmFilemanage)
+                                          Dim m = DirectCast(f, FrmFileManage)
                                           For Each name In {"other.csv", "log3.csv"}
                                               m.lstDataFile.SelectedItem = name
                                               enabled.Add(String.Join(" ", {m.BtnFileDelete, m.BtnDispGraph, m.BtnPrint, m.BtnReturn}.Select(Function(b) b.Enabled)))

@@ -1,4 +1,4 @@
-Public Class FrmFilemanage
+Public Class FrmFileManage
     ''' <summary>
     ''' Holds full paths. The list box shows only file names, so a list index is turned into a path
     ''' by indexing this array.

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class FrmFilemanage
+Partial Class FrmFileManage
     Inherits System.Windows.Forms.Form
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
@@ -23,7 +23,7 @@ Partial Class FrmFilemanage
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmFilemanage))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmFileManage))
         Me.lstDataFile = New System.Windows.Forms.ListBox()
         Me.grpFileInfo = New System.Windows.Forms.GroupBox()
         Me.lblComment = New System.Windows.Forms.Label()
@@ -279,7 +279,7 @@ Partial Class FrmFilemanage
         '
         Me.prtDlg.UseEXDialog = True
         '
-        'FrmFilemanage
+        'FrmFileManage
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -297,7 +297,7 @@ Partial Class FrmFilemanage
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = "FrmFilemanage"
+        Me.Name = "FrmFileManage"
         Me.ShowIcon = False
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
