@@ -45,7 +45,7 @@ Partial Class FrmUsbConnect
         Me.txtUsb.Size = New System.Drawing.Size(152, 220)
         Me.txtUsb.TabIndex = 1
         '
-        'frmUsbConnect
+        'FrmUsbConnect
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -54,7 +54,7 @@ Partial Class FrmUsbConnect
         Me.Controls.Add(Me.btnOK)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = "frmUsbConnect"
+        Me.Name = "FrmUsbConnect"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "USB接続状況"
         Me.ResumeLayout(False)
