@@ -29,16 +29,16 @@ Module modConst
 
     'フォルダ名と拡張子
     Public Const DATA_SAVE_FOLDER As String = "C:\VALRAVIA\Data"
-    ''' <summary>
-    ''' The error log lives inside the data folder, so that folder must exist before either file is
-    ''' written.
-    ''' </summary>
     Public Const DATA_FILE_EXT As String = ".csv"
     ''' <summary>
     ''' The dialog filter text is "description|pattern"; the pattern must stay in step with
     ''' DATA_FILE_EXT.
     ''' </summary>
     Public Const DATA_FILE_FILTER As String = "カンマ区切りファイル(*.csv)|*.csv"
+    ''' <summary>
+    ''' The error log lives inside the data folder, so that folder must exist before either file is
+    ''' written.
+    ''' </summary>
     Public Const ERROR_LOG_FILE As String = "C:\VALRAVIA\Data\ErrorLog.txt"
 
     'ログファイル保存 Titleデータ
